@@ -9,6 +9,7 @@ Module Module1
     Public regDemo As Boolean = True              '--If false, disables all checks inside program
     Public regMaxReportCount As Long = 25         '--if > 0, will limit max reports shared
     Public regReportCount As Long = 25            '--Intial count value for reports shared
+    Public IsAcuityVersion As Boolean = False
 #End Region
 
 #Region "Main Application Definitions"

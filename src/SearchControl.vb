@@ -273,7 +273,7 @@ Public Class jSearchControl
         _searching = False
         Dim i As Integer
         For i = 0 To _list.Columns.Count - 1
-            If _list.Items(_list.Items.Count).Text = "" Then
+            If _list.Items.Count > 0 AndAlso _list.Items(_list.Items.Count - 1).Text = "" Then
                 Exit For
             End If
         Next i

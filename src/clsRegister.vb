@@ -235,7 +235,7 @@ TestKeyError:
     End Function
 
     Public Function CreateSerialNumber(ByRef returnGUID As String) As String
-        Dim dirCreate As Date = Directory.GetCreationTime(Environment.SystemDirectory)
+        Dim dirCreate As Date = Directory.GetCreationTime(If(Environment.SystemDirectory <> "", Environment.SystemDirectory, "/"))
         Dim CurrenTime As Date = Now()
 
         Dim temp2 As String = "11"

@@ -27,7 +27,9 @@ Friend Class clsReport
     Private pCount As Integer = 2
 #End Region
 
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Integer
+    Private Function timeGetTime() As Integer
+        Return Environment.TickCount
+    End Function
 
     ''' <summary>
     ''' Builds the whole report in memory and writes it in one go. Returns True on success; on any
@@ -681,7 +683,7 @@ Friend Class clsReport
         st = ""
         If Not IsNothing(MySetting.ReportImage) Then
             Try
-                Module1.MySetting.ReportImage.Save(MyPic, System.Drawing.Imaging.ImageFormat.Png)
+                Using fs As New IO.FileStream(MyPic, IO.FileMode.Create) : Module1.MySetting.ReportImage.Save(fs, System.Drawing.Imaging.ImageFormat.Png) : End Using
                 ' The src is fixed, so cssPath must lie in the images folder beside the page. If
                 ' saving the image throws, st stays empty and the header text is dropped as well.
                 st = "<img src=""images\Header.png"" border=0>"

@@ -76,6 +76,10 @@ Partial Public Class frmIsoViewer
             myPic = cc.MakeISOFCChartLRGToImage("", NumericUpDown1.Value, NumericUpDown2.Value, RepSetting.FCLineValues, NumericUpDown3.Value, NumericUpDown4.Value, Pin.X, Pin.Y, False, RepSetting.FCUseMaxCd, RepSetting.FCLLF, True, True, 290, True)
 
             picbox1.Image = myPic
+            MyPicFile = jTempPathImg & IO.Path.GetFileNameWithoutExtension(MyFile) & "_iso.png"
+            IO.Directory.CreateDirectory(jTempPathImg)
+            ' Saved through a stream, so the path maps like other file access on Mono.
+            Using fs As New IO.FileStream(MyPicFile, IO.FileMode.Create) : myPic.Save(fs, System.Drawing.Imaging.ImageFormat.Png) : End Using
 
         Catch ex As Exception
             picbox1.Image = Nothing

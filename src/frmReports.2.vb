@@ -60,9 +60,9 @@ Partial Public Class frmReports
 #Region "Declarations"
     Private MyCaption As String = "Report Designer - "
     ''' <summary>
-    ''' Dim at class level is Private, the same as the Private fields around it.
+    ''' Public, because Module1, clsHost and frmIsoViewer set it.
     ''' </summary>
-    Dim MyPage As Integer = 0
+    Public MyPage As Integer = 0
     Dim IsStartUp As Boolean = True
     Private MadeChange As Boolean = False
     Private cBag As New clsPropertyBag

@@ -71,7 +71,7 @@ Partial Public Class frmReports
         Try
             ' jAppPath is joined without a separator, so it must already end with one.
             img_file = jAppPath & "PhotomProHeader.png"
-            Dim img As New Bitmap(img_file)
+            Dim img As New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(img_file)))
             picImage.Image = CType(img, Image)
 
             ' The image is loaded before the title, so if the title step fails the header image

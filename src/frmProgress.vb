@@ -1,0 +1,45 @@
+''' <summary>
+''' Small progress window that clsReport drives from the report's worker thread. The window
+''' lives on the main window's UI thread: every call is posted there and never waits, so the
+''' report is never held up. Without a main window (or before it has a handle) nothing is shown.
+''' </summary>
+Public Class frmProgress
+
+    Private Sub Post(ByVal a As MethodInvoker)
+        Dim m As Form = Module1.fMain
+        If m Is Nothing OrElse m.IsDisposed OrElse Not m.IsHandleCreated Then Return
+        Dim safe As MethodInvoker = Sub()
+                                        Try
+                                            If Not IsDisposed Then a()
+                                        Catch
+                                        End Try
+                                    End Sub
+        Try
+            If m.InvokeRequired Then m.BeginInvoke(safe) Else safe()
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>Shows the window with room for the given number of steps.</summary>
+    Public Sub ShowMe(ByVal steps As Integer)
+        Post(Sub()
+                 ProgressBar1.Maximum = Math.Max(steps, 1)
+                 Show(Module1.fMain)
+             End Sub)
+    End Sub
+
+    ''' <summary>Shows the text and moves the bar one step (it stops at the end).</summary>
+    Public Sub ProgressChange(ByVal text As String)
+        Post(Sub()
+                 Label1.Text = text
+                 If ProgressBar1.Value < ProgressBar1.Maximum Then ProgressBar1.Value += 1
+                 Refresh()
+             End Sub)
+    End Sub
+
+    ''' <summary>Disposed rather than closed: Mono ignores a close while a message box disables the form.</summary>
+    Public Sub CloseMe()
+        Post(AddressOf Dispose)
+    End Sub
+
+End Class
