@@ -1,0 +1,119 @@
+Imports System.IO
+Imports System.Threading
+Imports Xunit
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's main window on one GUI thread for the whole test run, as the program runs
+''' it, and lets a test act on that thread, wait for a window and close a modal dialog.
+''' </summary>
+Friend Module Gui
+    Public Main As frmMain
+    Public StartNotice As String
+    Public ReadOnly Data As String = Path.Combine(Path.GetTempPath(), "photompro-tests")
+
+    Private ReadOnly StartLock As New Object
+
+    ''' <summary>Starts the main window once; the evaluation notice of the start is closed.</summary>
+    Public Sub Start()
+        SyncLock StartLock
+            If Main IsNot Nothing Then Return
+            TestFiles.WriteAll()
+            ' A fresh install: no trial count left by an earlier run.
+            File.Delete(jAppPath & "PhotomPro.config.pdb")
+            Dim t As New Thread(Sub()
+                                    Dim f As New frmMain
+                                    Main = f
+                                    Application.Run(f)
+                                End Sub)
+            t.SetApartmentState(ApartmentState.STA)
+            t.IsBackground = True
+            t.Start()
+            Dim reg As frmRegister = WaitForm(Of frmRegister)()
+            StartNotice = OnUi(Function() reg.Controls.OfType(Of Control).Aggregate("", Function(s, c) s & c.Text & vbLf))
+            CloseForm(reg)
+            Assert.True(WaitFor(Function() Main.Visible))
+        End SyncLock
+    End Sub
+
+    Public Function OnUi(Of T)(ByVal f As Func(Of T)) As T
+        Dim w As Control = Main
+        If w Is Nothing OrElse Not w.IsHandleCreated Then
+            WaitFor(Function() Main IsNot Nothing AndAlso Main.IsHandleCreated, False)
+            w = Main
+        End If
+        Return CType(w.Invoke(f), T)
+    End Function
+
+    Public Sub OnUi(ByVal a As Action)
+        Main.Invoke(a)
+    End Sub
+
+    ''' <summary>Runs a command that opens a modal dialog without waiting for it to end.</summary>
+    Public Sub Post(ByVal a As Action)
+        Main.BeginInvoke(a)
+    End Sub
+
+    Public Sub Click(ByVal command As String)
+        OnUi(Sub() MenuClick(command))
+    End Sub
+
+    ''' <summary>Polls a condition on the GUI thread.</summary>
+    Public Function WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal onUiThread As Boolean = True, Optional ByVal seconds As Integer = 30) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do
+            Try
+                If If(onUiThread, OnUi(cond), cond()) Then Return True
+            Catch ex As Exception
+            End Try
+            If Now > until Then Return False
+            Thread.Sleep(100)
+        Loop
+    End Function
+
+    ''' <summary>Waits for an open window of type T (and matching pred) and returns it.</summary>
+    Public Function WaitForm(Of T As Form)(Optional ByVal pred As Func(Of T, Boolean) = Nothing) As T
+        Dim found As T = Nothing
+        Assert.True(WaitFor(Function()
+                                found = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso (pred Is Nothing OrElse pred(x)))
+                                Return found IsNot Nothing
+                            End Function, Main IsNot Nothing AndAlso Main.IsHandleCreated), "window " & GetType(T).Name & " did not open")
+        Return found
+    End Function
+
+    ''' <summary>Waits for a message box (any open form of a type the program has not) and returns its text.</summary>
+    Public Function CloseMessage() As String
+        Dim box As Form = WaitForm(Of Form)(Function(f) f.GetType().Assembly IsNot GetType(frmMain).Assembly AndAlso f.GetType().Name.Contains("MessageBox"))
+        Dim text As String = OnUi(Function() box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box).ToString())
+        CloseForm(box)
+        Return text
+    End Function
+
+    Public Sub CloseForm(ByVal f As Form)
+        f.Invoke(New Action(Sub() f.Close()))
+        WaitFor(Function() Not f.Visible)
+    End Sub
+
+    Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return CType(parent.Controls.Find(name, True).First(), T)
+    End Function
+
+    Public Function ActiveReport() As frmMDIChild
+        Return OnUi(Function() CType(Main.ActiveMdiChild, frmMDIChild))
+    End Function
+
+    ''' <summary>Waits until the report window shows a page and returns its text.</summary>
+    Public Function ShownText(ByVal w As frmMDIChild) As String
+        Dim s As String = ""
+        WaitFor(Function()
+                    s = w.AxWebBrowser1.Viewer.Text
+                    Return s.Length > 0
+                End Function)
+        Return s
+    End Function
+
+    Public Sub CloseAllWindows()
+        Click("bCloseAll")
+    End Sub
+End Module
