@@ -37,7 +37,9 @@ Public Class frmMDIChild
 
         Dim MyReport As New clsReport
         ' Only jReport and jFileSrc write MyHTMLFile. The other types navigate to whatever that
-        ' file already holds.
+        ' file already holds. One report is built at a time: the drawing library the plots use
+        ' is not safe on several threads at once.
+        SyncLock GetType(clsReport)
         Select Case MyReportType
 
             Case frmMDIChild.ReportType.jReport
@@ -54,6 +56,7 @@ Public Class frmMDIChild
 
 
         End Select
+        End SyncLock
 
         ' A failed navigation is ignored and the browser keeps its current page.
         Try

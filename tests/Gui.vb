@@ -4,6 +4,19 @@ Imports Xunit
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
+''' <summary>Every test class joins this collection, so the main window closes once all have run.</summary>
+<CollectionDefinition("App")>
+Public Class AppCollection
+    Implements ICollectionFixture(Of AppFixture)
+End Class
+
+Public Class AppFixture
+    Implements IDisposable
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Gui.Main IsNot Nothing Then Gui.Main.BeginInvoke(New Action(Sub() Application.ExitThread()))
+    End Sub
+End Class
+
 ''' <summary>
 ''' Runs the program's main window on one GUI thread for the whole test run, as the program runs
 ''' it, and lets a test act on that thread, wait for a window and close a modal dialog.
@@ -18,7 +31,13 @@ Friend Module Gui
     ''' <summary>Starts the main window once; the evaluation notice of the start is closed.</summary>
     Public Sub Start()
         SyncLock StartLock
-            If Main IsNot Nothing Then Return
+            If Main IsNot Nothing Then
+                ' A dialog left open by a failed test is closed.
+                For Each f As Form In OnUi(Function() Application.OpenForms.OfType(Of Form).Where(Function(x) x.Modal).ToArray())
+                    CloseForm(f)
+                Next
+                Return
+            End If
             TestFiles.WriteAll()
             ' A fresh install: no trial count left by an earlier run.
             File.Delete(jAppPath & "PhotomPro.config.pdb")
@@ -43,12 +62,23 @@ Friend Module Gui
             WaitFor(Function() Main IsNot Nothing AndAlso Main.IsHandleCreated, False)
             w = Main
         End If
-        Return CType(w.Invoke(f), T)
+        ' BeginInvoke always runs on the window's own thread (Mono's Invoke may run in place).
+        Dim r As IAsyncResult = w.BeginInvoke(f)
+        If Not r.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("The window's thread is held, open: " & OpenWindows())
+        Return CType(w.EndInvoke(r), T)
     End Function
 
     Public Sub OnUi(ByVal a As Action)
-        Main.Invoke(a)
+        OnUi(Function()
+                 a()
+                 Return True
+             End Function)
     End Sub
+
+    ''' <summary>The captions and texts of the open windows, for a failure's message.</summary>
+    Public Function OpenWindows() As String
+        Return String.Join(" | ", Application.OpenForms.OfType(Of Form).ToArray().Select(Function(f) f.GetType().Name & ": " & f.Text & " " & String.Join(" ", f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) CStr(fi.GetValue(f))))))
+    End Function
 
     ''' <summary>Runs a command that opens a modal dialog without waiting for it to end.</summary>
     Public Sub Post(ByVal a As Action)
@@ -85,13 +115,13 @@ Friend Module Gui
     ''' <summary>Waits for a message box (any open form of a type the program has not) and returns its text.</summary>
     Public Function CloseMessage() As String
         Dim box As Form = WaitForm(Of Form)(Function(f) f.GetType().Assembly IsNot GetType(frmMain).Assembly AndAlso f.GetType().Name.Contains("MessageBox"))
-        Dim text As String = OnUi(Function() box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box).ToString())
+        Dim text As String = OnUi(Function() String.Join(vbLf, box.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) CStr(fi.GetValue(box)))))
         CloseForm(box)
         Return text
     End Function
 
     Public Sub CloseForm(ByVal f As Form)
-        f.Invoke(New Action(Sub() f.Close()))
+        f.EndInvoke(f.BeginInvoke(New Action(Sub() f.Close())))
         WaitFor(Function() Not f.Visible)
     End Sub
 
@@ -116,4 +146,28 @@ Friend Module Gui
     Public Sub CloseAllWindows()
         Click("bCloseAll")
     End Sub
+
+    ''' <summary>Answers a Windows Forms file dialog (a window of Mono's own) with a path.</summary>
+    Public Sub AnswerFileDialog(ByVal title As String, ByVal fileName As String)
+        Dim dlg As Form = WaitForm(Of Form)(Function(f) f.Text = title)
+        OnUi(Sub()
+                 Dim all As IEnumerable(Of Control) = Descendants(dlg)
+                 all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                 all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save").PerformClick()
+             End Sub)
+        WaitFor(Function() Not dlg.Visible)
+    End Sub
+
+    Public Function Descendants(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Descendants(x)))
+    End Function
+
+    ''' <summary>Opens a report for one of the test files and returns its window once it shows.</summary>
+    Public Function OpenReport(ByVal name As String) As frmMDIChild
+        OnUi(Sub() Main.jWindow_Open(PathOf(name), frmMain.jRepTypes.jReport, False, "", ""))
+        Dim w As frmMDIChild = ActiveReport()
+        ShownText(w)
+        WaitFor(Function() jMyIESFile = PathOf(name))
+        Return w
+    End Function
 End Module

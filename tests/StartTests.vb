@@ -1,5 +1,6 @@
 Imports Xunit
 
+<Collection("App")>
 Public Class StartTests
     <Fact>
     Public Sub MainWindowOpensBehindTheEvaluationNotice()

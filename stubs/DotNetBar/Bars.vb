@@ -198,9 +198,10 @@ Namespace DevComponents.DotNetBar
                                          If pop IsNot Nothing Then MoveItems(pop.SubItems, menu.Items)
                                          e.Cancel = menu.Items.Count = 0
                                      End Sub
+            ' The items go back once the click that closed the menu has been handled.
             AddHandler menu.Closed, Sub(s, e)
                                         Dim pop = ContextMenus(name)
-                                        If pop IsNot Nothing Then MoveItems(menu.Items, pop.SubItems)
+                                        If pop IsNot Nothing Then control.BeginInvoke(New Action(Sub() MoveItems(menu.Items, pop.SubItems)))
                                     End Sub
             control.ContextMenuStrip = menu
         End Sub

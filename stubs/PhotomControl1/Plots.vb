@@ -378,7 +378,10 @@ Namespace PhotomControl1
         ''' <summary>Saves the image as PNG; False when it cannot.</summary>
         Public Function ImageToFile(ByVal Img As Image, ByVal FileName As String) As Boolean
             Try
-                Img.Save(FileName, System.Drawing.Imaging.ImageFormat.Png)
+                ' Through a stream: Mono's Image.Save(path) takes no notice of MONO_IOMAP.
+                Using fs As New IO.FileStream(FileName, IO.FileMode.Create)
+                    Img.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
+                End Using
                 Return True
             Catch ex As Exception
                 Return False
