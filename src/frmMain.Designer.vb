@@ -132,7 +132,6 @@ Partial Class frmMain
         '
         'OpenFileDialog1
         '
-        Me.OpenFileDialog1.Multiselect = True
         '
         'bPopFiles
         '

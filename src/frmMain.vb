@@ -304,7 +304,10 @@ Public Class frmMain
 
     Public Sub OnOpenFile(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim ies As String = "IES Files(*.ies)|*.ies", ldt As String = "EULUMDAT Files(*.ldt)|*.ldt"
-        With OpenFileDialog1
+        ' A dialog of its own: under Mono, OpenFileDialog1 shown again without multi-select after a
+        ' multi-select use (clsExport.AddPicture) stops answering.
+        Using dlg As New OpenFileDialog
+        With dlg
             .Title = "Open Photometric Files..."
             .Multiselect = True
             .FileName = ""
@@ -316,6 +319,7 @@ Public Class frmMain
                 jWindow_Open(f, jRepTypes.jReport, False, "", "")
             Next
         End With
+        End Using
     End Sub
 
     Public Sub jFileList_AddTo(ByVal FileName As String)

@@ -27,13 +27,14 @@ Friend Module Gui
     Public ReadOnly Data As String = Path.Combine(Path.GetTempPath(), "photompro-tests")
 
     Private ReadOnly StartLock As New Object
+    Private GuiThread As Thread
 
     ''' <summary>Starts the main window once; the evaluation notice of the start is closed.</summary>
     Public Sub Start()
         SyncLock StartLock
             If Main IsNot Nothing Then
                 ' A dialog left open by a failed test is closed.
-                For Each f As Form In OnUi(Function() Application.OpenForms.OfType(Of Form).Where(Function(x) x.Modal).ToArray())
+                For Each f As Form In OnUi(Function() Application.OpenForms.OfType(Of Form).Where(Function(x) x.Modal AndAlso x.Visible).ToArray())
                     CloseForm(f)
                 Next
                 Return
@@ -42,6 +43,7 @@ Friend Module Gui
             ' A fresh install: no trial count left by an earlier run.
             File.Delete(jAppPath & "PhotomPro.config.pdb")
             Dim t As New Thread(Sub()
+                                    GuiThread = Thread.CurrentThread
                                     Dim f As New frmMain
                                     Main = f
                                     Application.Run(f)
@@ -62,6 +64,7 @@ Friend Module Gui
             WaitFor(Function() Main IsNot Nothing AndAlso Main.IsHandleCreated, False)
             w = Main
         End If
+        If Thread.CurrentThread Is GuiThread Then Return f()
         ' BeginInvoke always runs on the window's own thread (Mono's Invoke may run in place).
         Dim r As IAsyncResult = w.BeginInvoke(f)
         If Not r.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("The window's thread is held, open: " & OpenWindows())
@@ -108,7 +111,7 @@ Friend Module Gui
         Assert.True(WaitFor(Function()
                                 found = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso (pred Is Nothing OrElse pred(x)))
                                 Return found IsNot Nothing
-                            End Function, Main IsNot Nothing AndAlso Main.IsHandleCreated), "window " & GetType(T).Name & " did not open")
+                            End Function, Main IsNot Nothing AndAlso Main.IsHandleCreated), "window " & GetType(T).Name & " did not open: " & OpenWindows())
         Return found
     End Function
 
@@ -155,7 +158,11 @@ Friend Module Gui
                  all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
                  all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save").PerformClick()
              End Sub)
-        WaitFor(Function() Not dlg.Visible)
+        If Not WaitFor(Function() Not dlg.Visible, True, 10) Then
+            Dim what As String = OnUi(Function() String.Join(" | ", Descendants(dlg).Select(Function(c) c.GetType().Name & ":" & c.Text)))
+            CloseForm(dlg)
+            Throw New Exception("file dialog not answered: " & what)
+        End If
     End Sub
 
     Public Function Descendants(ByVal c As Control) As IEnumerable(Of Control)
