@@ -109,6 +109,9 @@ Friend Module Gui
                                 found = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso (pred Is Nothing OrElse pred(x)))
                                 Return found IsNot Nothing
                             End Function, Main IsNot Nothing AndAlso Main.IsHandleCreated), "window " & GetType(T).Name & " did not open")
+        ' Xvfb runs no window manager, so no window is ever activated; a program's window is
+        ' activated here as a desktop activates a window it shows.
+        If found.GetType().Assembly Is GetType(frmMain).Assembly Then OnUi(Sub() GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(found, New Object() {EventArgs.Empty}))
         Return found
     End Function
 
