@@ -73,8 +73,8 @@ Partial Public Class frmReports
 
         CheckBox7.Checked = RepSetting.LUFlood
 
-        RadioButton1.Checked = CBool(RepSetting.IllBeamType)
-        RadioButton2.Checked = Not RepSetting.IllBeamType
+        RadioButton1.Checked = (RepSetting.IllBeamType = 0)
+        RadioButton2.Checked = (RepSetting.IllBeamType <> 0)
 
         If Not IsNumeric(RepSetting.FCMountingHeight) Then RepSetting.FCMountingHeight = 10.0#
         ' A mounting height below 1 is treated as unset and replaced by 10.
