@@ -53,6 +53,13 @@ Friend Module Gui
             StartNotice = OnUi(Function() reg.Controls.OfType(Of Control).Aggregate("", Function(s, c) s & c.Text & vbLf))
             CloseForm(reg)
             Assert.True(WaitFor(Function() Main.Visible))
+            ' The shared data folder's settings may name another install's templates: this run
+            ' keeps to its own folder and default template, as a fresh install does.
+            OnUi(Sub()
+                     MySetting.TemplateDIR = jAppPath & "config\" : MySetting.TemplateName = "Default"
+                     jConfigPath = MySetting.TemplateDIR
+                     Call New clsResource().GetReportSettings()
+                 End Sub)
         End SyncLock
     End Sub
 
