@@ -26,6 +26,10 @@ Public Class IsoViewerTests
     <Fact>
     Public Sub ViewerPlotsTheFileFollowsItsInputsAndOpensTheLargePlotAndItsWindow()
         OpenReport("uniform.ies")
+        ' The inputs start from the designer's values, not from those an earlier run kept.
+        OnUi(Sub()
+                 MySetting.FCMountingHeight3 = 10 : MySetting.FCGridWidthINT2 = 6 : MySetting.FCGridTilt2 = 0 : MySetting.FCGridLoc2 = 6
+             End Sub)
         Post(Sub() MenuClick("bISO"))
         Dim v As frmIsoViewer = WaitForm(Of frmIsoViewer)()
         Assert.Contains("uniform.ies", OnUi(Function() v.Text))
@@ -51,8 +55,7 @@ Public Class IsoViewerTests
         Assert.NotEqual(last, Plot(v))
         OnUi(Sub() v.Button3.PerformClick())
         Dim rep As frmMDIChild = ActiveReport()
-        ShownText(rep)
-        Assert.Contains("uniform_rep_6.Png", File.ReadAllText(rep.MyHTMLFile))
+        Assert.True(WaitFor(Function() File.ReadAllText(rep.MyHTMLFile).Contains("uniform_rep_6.Png")))
         OnUi(Sub() v.Button4.PerformClick())
         Dim win As frmMDIChild = ActiveReport()
         Assert.Equal("uniform.ies(Iso View)", OnUi(Function() win.Text))
