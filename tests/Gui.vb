@@ -55,6 +55,13 @@ Friend Module Gui
             StartNotice = OnUi(Function() reg.Controls.OfType(Of Control).Aggregate("", Function(s, c) s & c.Text & vbLf))
             CloseForm(reg)
             Assert.True(WaitFor(Function() Main.Visible))
+            ' The shared data folder's settings may name another install's templates: this run
+            ' keeps to its own folder and default template, as a fresh install does.
+            OnUi(Sub()
+                     MySetting.TemplateDIR = jAppPath & "config\" : MySetting.TemplateName = "Default"
+                     jConfigPath = MySetting.TemplateDIR
+                     Call New clsResource().GetReportSettings()
+                 End Sub)
         End SyncLock
     End Sub
 
@@ -112,6 +119,9 @@ Friend Module Gui
                                 found = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso (pred Is Nothing OrElse pred(x)))
                                 Return found IsNot Nothing
                             End Function, Main IsNot Nothing AndAlso Main.IsHandleCreated), "window " & GetType(T).Name & " did not open: " & OpenWindows())
+        ' Xvfb runs no window manager, so no window is ever activated; a program's window is
+        ' activated here as a desktop activates a window it shows.
+        If found.GetType().Assembly Is GetType(frmMain).Assembly Then OnUi(Sub() GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(found, New Object() {EventArgs.Empty}))
         Return found
     End Function
 
