@@ -172,7 +172,7 @@ Public Class frmFavEdit
             ToolTip1.SetToolTip(Me.ListView1, (tLI.Tag))
 
             ' Setting these boxes raises their TextChanged handlers, which write the same values
-            ' back to the focused item.
+            ' back to the focused item; only a changed value marks the list edited.
             Me.Text1.Text = tLI.Text
             ' Subitems 6 and 7 are the Description and Cost/Other columns added in Form1_Load.
             Me.TextBox1.Text = tLI.SubItems(6).Text
@@ -225,9 +225,10 @@ Public Class frmFavEdit
 
         On Error Resume Next
 
-        ' Clears the order set by OnFavList_SortA or OnFavList_SortD, so Insert keeps the dropped
-        ' position instead of placing the item by sort.
+        ' Clears the order set by OnFavList_SortA, OnFavList_SortD or a column click, so Insert
+        ' keeps the dropped position instead of placing the item by sort.
         ListView1.Sorting = SortOrder.None
+        ListView1.ListViewItemSorter = Nothing
 
         Dim tOldIndex As Integer = CInt(e.Data.GetData(DataFormats.StringFormat).ToString())
         Dim tPoint As System.Drawing.Point
@@ -260,6 +261,7 @@ Public Class frmFavEdit
         Try
             Dim tLI As ListViewItem
             tLI = ListView1.FocusedItem
+            If Not String.Equals(tLI.Text, Text1.Text) Then Edited()
             tLI.Text = Text1.Text
         Catch
         End Try
@@ -271,6 +273,7 @@ Public Class frmFavEdit
         Try
             Dim tLI As ListViewItem
             tLI = ListView1.FocusedItem
+            If Not String.Equals(tLI.SubItems(6).Text, TextBox1.Text) Then Edited()
             tLI.SubItems(6).Text = TextBox1.Text
         Catch
         End Try
@@ -282,6 +285,7 @@ Public Class frmFavEdit
         Try
             Dim tLI As ListViewItem
             tLI = ListView1.FocusedItem
+            If Not String.Equals(tLI.SubItems(7).Text, TextBox2.Text) Then Edited()
             tLI.SubItems(7).Text = TextBox2.Text
         Catch
         End Try
