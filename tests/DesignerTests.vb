@@ -158,8 +158,9 @@ Public Class DesignerTests
              End Sub)
         Assert.Equal(folder & "\", jConfigPath)
         Post(Sub() MenuClick("bOpen"))
-        CloseForm(WaitForm(Of Form)(Function(f) f.Text = "Open Photometric Files..."))
-        Assert.StartsWith("EULUMDAT", OnUi(Function() Main.OpenFileDialog1.Filter))
+        Dim dlg As Form = WaitForm(Of Form)(Function(f) f.Text = "Open Photometric Files...")
+        Assert.StartsWith("EULUMDAT", OnUi(Function() Descendants(dlg).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).Items(0).ToString()))
+        CloseForm(dlg)
         ' What the program saves on closing, the next start reads.
         OnUi(Sub() MySetting.Save())
         Dim nextRun As New AppSettings

@@ -13,8 +13,9 @@ Public Class StartTests
         Assert.True(regDemo)
         Assert.True(File.Exists(jAppPath & "PhotomPro.config.pdb"))
         Assert.True(OnUi(Function() Main.IsMdiContainer AndAlso Main.Visible))
-        Assert.Equal(jAppPath & "config\", jConfigPath)
-        Assert.Equal(MySetting.TemplateName, OnUi(Function() Main.lblPanel2.Text))
+        ' The favourites kept by the last run are listed.
+        Dim kept As Integer = If(File.Exists(FavoriteFile), XElement.Load(FavoriteFile).Elements("Item").Count(), 0)
+        Assert.Equal(kept, OnUi(Function() Main.ListView2.Items.Count))
     End Sub
 
     <Fact>
