@@ -13,7 +13,7 @@ End Class
 Public Class AppFixture
     Implements IDisposable
     Public Sub Dispose() Implements IDisposable.Dispose
-        If Gui.Main IsNot Nothing Then Gui.Main.BeginInvoke(New Action(Sub() Application.ExitThread()))
+        If Gui.Main IsNot Nothing AndAlso Not Gui.Main.IsDisposed Then Gui.Main.BeginInvoke(New Action(Sub() Application.ExitThread()))
     End Sub
 End Class
 

@@ -58,3 +58,40 @@ Public Class StartTests
         Assert.Contains("Search", ShownText(ActiveReport()))
     End Sub
 End Class
+
+<Collection("App")>
+Public Class CommandLineTests
+    <Fact>
+    Public Sub FilesNamedOnTheCommandLineOpenAsReports()
+        TestFiles.WriteAll()
+        File.Delete(jAppPath & "PhotomPro.config.pdb")
+        Dim page As String = jTempPath & "sym3_rep.htm"
+        File.Delete(page)
+        Dim program As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PhotomPro.exe") & """ """ & PathOf("sym3.ldt") & """") With {.UseShellExecute = False})
+        Try
+            ' The evaluation notice comes first; a user closes it with Escape.
+            Process.Start("xdotool", "search --sync --name ""Welcome to Product Registration"" windowfocus --sync key Escape").WaitForExit(30000)
+            Dim until As Date = Now.AddSeconds(30)
+            Do Until File.Exists(page) OrElse Now > until
+                Threading.Thread.Sleep(200)
+            Loop
+            Assert.Contains("Acme", File.ReadAllText(page))
+        Finally
+            program.Kill()
+        End Try
+    End Sub
+End Class
+
+<Collection("App")>
+Public Class ExitTests
+    <Fact>
+    Public Sub ExitClosesTheWindowAndKeepsTheSettings()
+        Gui.Start()
+        Dim settings As String = jAppDataPath & "PhotomPro.settings.xml"
+        File.Delete(settings)
+        OnUi(Sub() MySetting.LastSearchText = "KEPT")
+        Click("bExit")
+        Assert.True(WaitFor(Function() File.Exists(settings), False))
+        Assert.Contains("KEPT", File.ReadAllText(settings))
+    End Sub
+End Class
