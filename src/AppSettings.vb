@@ -56,15 +56,9 @@ Public Class AppSettings
 
     Private Const SettingsFile As String = "PhotomPro.settings.xml"
 
-    ''' <summary>
-    ''' Reads the settings file (a missing or unreadable one leaves the defaults), points jConfigPath
-    ''' at the template folder and reads the current template.
-    ''' </summary>
+    ''' <summary>Reads the settings file; a missing or unreadable one leaves the defaults.</summary>
     Public Sub Load()
         ReadXml(jAppDataPath & SettingsFile, Me)
-        jConfigPath = TemplateDIR
-        Dim res As New clsResource
-        res.GetReportSettings()
     End Sub
 
     Public Sub Save()
