@@ -52,7 +52,7 @@ Friend Module Gui
             t.IsBackground = True
             t.Start()
             Dim reg As frmRegister = WaitForm(Of frmRegister)()
-            StartNotice = OnUi(Function() reg.Controls.OfType(Of Control).Aggregate("", Function(s, c) s & c.Text & vbLf))
+            StartNotice = TextOf(reg)
             CloseForm(reg)
             Assert.True(WaitFor(Function() Main.Visible))
             ' The shared data folder's settings may name another install's templates: this run
@@ -174,6 +174,11 @@ Friend Module Gui
             Throw New Exception("file dialog not answered: " & what)
         End If
     End Sub
+
+    ''' <summary>The texts a window shows, read on the GUI thread.</summary>
+    Public Function TextOf(ByVal f As Form) As String
+        Return OnUi(Function() String.Join(" ", Descendants(f).Select(Function(c) c.Text)))
+    End Function
 
     Public Function Descendants(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Descendants(x)))

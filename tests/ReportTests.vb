@@ -78,7 +78,7 @@ Public Class ReportTests
         OpenReport("uniform.ies")
         Post(Sub() MenuClick("bExport"))
         Dim notice As frmRegister = WaitForm(Of frmRegister)()
-        Assert.Contains("Command not available", OnUi(Function() String.Join(" ", Descendants(notice).Select(Function(c) c.Text))))
+        Assert.Contains("Command not available", TextOf(notice))
         CloseForm(notice)
     End Sub
 

@@ -22,7 +22,7 @@ Public Class StartTests
     Public Sub EachStartCountsATrialUse()
         Post(Sub() Call New clsRegister(New frmRegister).RegistrationCheck("PhotomPro", "1.3.16", "", jAppPath))
         Dim notice As frmRegister = WaitForm(Of frmRegister)()
-        Assert.Contains("9 more uses", OnUi(Function() String.Join(" ", Descendants(notice).Select(Function(c) c.Text))))
+        Assert.Contains("9 more uses", TextOf(notice))
         CloseForm(notice)
         Assert.True(regDemo)
     End Sub
@@ -45,7 +45,7 @@ Public Class StartTests
     Public Sub AboutShowsTheCaptionAndEvaluationState()
         Post(Sub() MenuClick("bAbout"))
         Dim about As frmAbout = WaitForm(Of frmAbout)()
-        Dim text As String = OnUi(Function() String.Join(" ", Descendants(about).Select(Function(c) c.Text)))
+        Dim text As String = TextOf(about)
         CloseForm(about)
         Assert.Contains("PhotomPro 1.3.16", text)
         Assert.Contains("Evaluation", text)
