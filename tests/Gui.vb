@@ -163,6 +163,7 @@ Friend Module Gui
     ''' <summary>Answers a Windows Forms file dialog (a window of Mono's own) with a path.</summary>
     Public Sub AnswerFileDialog(ByVal title As String, ByVal fileName As String)
         Dim dlg As Form = WaitForm(Of Form)(Function(f) f.Text = title)
+        WaitListed(dlg)
         OnUi(Sub()
                  Dim all As IEnumerable(Of Control) = Descendants(dlg)
                  all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
@@ -173,6 +174,29 @@ Friend Module Gui
             CloseForm(dlg)
             Throw New Exception("file dialog not answered: " & what)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Waits, as a person does before pressing Open, until Mono's file dialog has listed its folder
+    ''' and its thumbnail thread has been idle a moment: closed while that thread holds its lock and
+    ''' waits for the window's thread, the dialog deadlocks.
+    ''' </summary>
+    Private Sub WaitListed(ByVal dlg As Form)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim view As Control = OnUi(Function() Descendants(dlg).First(Function(c) c.GetType().Name = "MWFFileView"))
+        Dim idle As Integer = 0
+        Dim until As Date = Now.AddSeconds(30)
+        Do While idle < 5 AndAlso Now < until
+            Dim creator As Object = view.GetType().GetField("thumbCreator", flags).GetValue(view)
+            Dim busy As Object = If(creator Is Nothing, Nothing, creator.GetType().GetField("lockobject", flags).GetValue(creator))
+            If busy IsNot Nothing AndAlso Monitor.TryEnter(busy) Then
+                Monitor.Exit(busy)
+                idle += 1
+            Else
+                idle = 0
+            End If
+            Thread.Sleep(100)
+        Loop
     End Sub
 
     ''' <summary>The texts a window shows, read on the GUI thread.</summary>
