@@ -324,6 +324,8 @@ Module Module1
     ''' passed through unchanged.
     ''' </summary>
     Public Function RegisteredProduct(ByVal Caption As String, ByVal mes As String, Optional ByVal CanKill As Boolean = False) As Boolean
+        ' A report thread's notice is shown on the main window's thread, as ErrorHandle's message.
+        If fMain IsNot Nothing AndAlso fMain.IsHandleCreated AndAlso fMain.InvokeRequired Then Return fMain.Invoke(New Func(Of String, String, Boolean, Boolean)(AddressOf RegisteredProduct), Caption, mes, CanKill)
         If regDemo Then
             Dim ErrorMessage As New frmRegister
             ErrorMessage.ShowWarnings(Caption, mes, CanKill)
@@ -340,6 +342,12 @@ Module Module1
     ''' empty-string defaults take care of this for omitted arguments.
     ''' </summary>
     Public Sub ErrorHandle(ByVal MyDesc As String, Optional ByVal ERRDesc As String = "", Optional ByVal ERRSource As String = "")
+        ' A report thread's message is posted to the main window's thread (under Mono a window made
+        ' on another thread can hang the program); once the main window is gone, nothing is shown.
+        If fMain IsNot Nothing AndAlso (fMain.InvokeRequired OrElse fMain.IsDisposed) Then
+            If fMain.IsHandleCreated Then fMain.BeginInvoke(New Action(Of String, String, String)(AddressOf ErrorHandle), MyDesc, ERRDesc, ERRSource)
+            Return
+        End If
         If ERRSource.Length > 200 Then ERRSource = Mid(ERRSource, 1, 280)
         Dim MySource As String
         ' If a part is empty, its variable stays Nothing, and VB concatenates Nothing as an empty

@@ -1,16 +1,21 @@
 ''' <summary>
-''' Small progress window that clsReport drives from the report's worker thread. The window
-''' lives on the main window's UI thread: every call is posted there and never waits, so the
-''' report is never held up. Without a main window (or before it has a handle) nothing is shown.
+''' Small progress window that clsReport drives from the report's worker thread. The window is
+''' made, changed and closed on the main window's UI thread only (under Mono a window made or
+''' drawn on another thread can hang the program): every call is posted there and never waits,
+''' so the report is never held up. Without a main window (or before it has a handle) nothing is
+''' shown.
 ''' </summary>
 Public Class frmProgress
 
-    Private Sub Post(ByVal a As MethodInvoker)
+    Private Window As ProgressWindow
+
+    Private Sub Post(ByVal a As Action(Of ProgressWindow))
         Dim m As Form = Module1.fMain
         If m Is Nothing OrElse m.IsDisposed OrElse Not m.IsHandleCreated Then Return
         Dim safe As MethodInvoker = Sub()
                                         Try
-                                            If Not IsDisposed Then a()
+                                            If Window Is Nothing Then Window = New ProgressWindow
+                                            If Not Window.IsDisposed Then a(Window)
                                         Catch
                                         End Try
                                     End Sub
@@ -22,24 +27,24 @@ Public Class frmProgress
 
     ''' <summary>Shows the window with room for the given number of steps.</summary>
     Public Sub ShowMe(ByVal steps As Integer)
-        Post(Sub()
-                 ProgressBar1.Maximum = Math.Max(steps, 1)
-                 Show(Module1.fMain)
+        Post(Sub(w)
+                 w.ProgressBar1.Maximum = Math.Max(steps, 1)
+                 w.Show(Module1.fMain)
              End Sub)
     End Sub
 
     ''' <summary>Shows the text and moves the bar one step (it stops at the end).</summary>
     Public Sub ProgressChange(ByVal text As String)
-        Post(Sub()
-                 Label1.Text = text
-                 If ProgressBar1.Value < ProgressBar1.Maximum Then ProgressBar1.Value += 1
-                 Refresh()
+        Post(Sub(w)
+                 w.Label1.Text = text
+                 If w.ProgressBar1.Value < w.ProgressBar1.Maximum Then w.ProgressBar1.Value += 1
+                 w.Refresh()
              End Sub)
     End Sub
 
     ''' <summary>Disposed rather than closed: Mono ignores a close while a message box disables the form.</summary>
     Public Sub CloseMe()
-        Post(AddressOf Dispose)
+        Post(Sub(w) w.Dispose())
     End Sub
 
 End Class

@@ -61,6 +61,21 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub RefreshAllRebuildsEveryReportWhileTheWindowGoesOnAnswering()
+        Dim ws As frmMDIChild() = {OpenReport("uniform.ies"), OpenReport("down.ies"), OpenReport("sym3.ldt")}
+        OnUi(Sub()
+                 For Each w In ws : w.AxWebBrowser1.Viewer.Text = "" : Next
+             End Sub)
+        Click("bRefreshAll")
+        For Each w In ws
+            Assert.Contains(If(w Is ws(1), "Full Cutoff", "Acme"), ShownText(w))
+        Next
+        Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of Form).Any(Function(f) f.Text = "Report" AndAlso f.Visible)), OpenWindows())
+        Click("bArrange_V")
+        Assert.Equal(3, OnUi(Function() Main.MdiChildren.Length))
+    End Sub
+
+    <Fact>
     Public Sub PictureIsInsertedAndRemoved()
         Dim w As frmMDIChild = OpenReport("uniform.ies")
         Dim pic As String = PathOf("pic.png")

@@ -27,119 +27,123 @@ Namespace PhotomControl1
         ''' <summary>Candela curves of the planes asked, each with its opposite plane (a whole
         ''' circle) or alone, gamma 0-180 (ShowHalf). User planes above 0 are drawn.</summary>
         Public Function MakePolarPlotToImage(ByVal Title As String, ByVal ShowMaxPlane As Boolean, ByVal Show0_180 As Boolean, ByVal Show90_270 As Boolean, ByVal User1 As Single, ByVal User2 As Single, ByVal User3 As Single, ByVal ShowTitle As Boolean, ByVal ShowLegend As Boolean, ByVal Size As Integer, ByVal ForScreen As Boolean, ByVal Filled As Boolean, ByVal ShowHalf As Boolean) As Image
-            Dim planes As New List(Of Double)
-            If Show0_180 Then planes.Add(0)
-            If Show90_270 Then planes.Add(90)
-            Dim mi As Integer = -1
-            If ShowMaxPlane Then mi = planes.Count : planes.Add(MaxCdC)
-            For Each u As Single In New Single() {User1, User2, User3}
-                If u > 0 Then planes.Add(u Mod 360)
-            Next
-            If planes.Count = 0 Then planes.Add(0)
-            Dim top As Double = 0
-            For Each p In planes
-                For g = 0 To 180
-                    top = Math.Max(top, CandelaAt(p, g))
-                    If Not ShowHalf Then top = Math.Max(top, CandelaAt((p + 180) Mod 360, g))
+            Return OnWindowThread(Function()
+                Dim planes As New List(Of Double)
+                If Show0_180 Then planes.Add(0)
+                If Show90_270 Then planes.Add(90)
+                Dim mi As Integer = -1
+                If ShowMaxPlane Then mi = planes.Count : planes.Add(MaxCdC)
+                For Each u As Single In New Single() {User1, User2, User3}
+                    If u > 0 Then planes.Add(u Mod 360)
                 Next
-            Next
-            Dim st As Double = NiceStep(top, 4), rMax As Double = Math.Max(Math.Ceiling(top / st), 1) * st
-            Dim c = Begin(Size, Size, If(Title = "", "Candela Distribution (cd)", Title), ShowTitle, 6, If(ShowLegend, 2, 0), False)
-            Dim lm As Single = c.F.Height * 1.6F
-            Dim cx, rad As Single, cy As Single = c.R.Top + c.R.Height / 2.0F
-            If ShowHalf Then
-                rad = Math.Min(c.R.Width - 2 * lm, c.R.Height / 2.0F - lm) : cx = c.R.Left + (c.R.Width - rad) / 2
-            Else
-                rad = Math.Min(c.R.Width, c.R.Height) / 2.0F - lm : cx = c.R.Left + c.R.Width / 2.0F
-            End If
-            Using gp As New Pen(c.GridC)
-                Dim v As Double = st
-                Do While v <= rMax + st / 1000
-                    Dim r = CSng(v / rMax * rad)
-                    If ShowHalf Then c.G.DrawArc(gp, cx - r, cy - r, 2 * r, 2 * r, -90, 180) Else c.G.DrawEllipse(gp, cx - r, cy - r, 2 * r, 2 * r)
-                    Txt(c, Fmt(v), cx + 2, cy - r + c.F.Height / 2.0F, c.DataC)
-                    v += st
-                Loop
-                For a = 0 To 180 Step 30
-                    Dim s = CSng(Math.Sin(a * Math.PI / 180)), k = CSng(Math.Cos(a * Math.PI / 180))
-                    c.G.DrawLine(gp, cx, cy, cx + rad * s, cy + rad * k)
-                    Txt(c, a & "°", cx + (rad + lm / 2) * s, cy + (rad + lm / 2) * k, c.DataC, 1)
-                    If Not ShowHalf And a Mod 180 <> 0 Then
-                        c.G.DrawLine(gp, cx, cy, cx - rad * s, cy + rad * k)
-                        Txt(c, a & "°", cx - (rad + lm / 2) * s, cy + (rad + lm / 2) * k, c.DataC, 1)
-                    End If
-                Next
-            End Using
-            Dim names As New List(Of String)
-            For n = 0 To planes.Count - 1
-                Dim p = planes(n)
-                Dim pts As New List(Of PointF)
-                For g = 0 To 180
-                    Dim r = CSng(CandelaAt(p, g) / rMax * rad)
-                    pts.Add(New PointF(cx + r * CSng(Math.Sin(g * Math.PI / 180)), cy + r * CSng(Math.Cos(g * Math.PI / 180))))
-                Next
-                If Not ShowHalf Then
-                    For g = 180 To 0 Step -1
-                        Dim r = CSng(CandelaAt((p + 180) Mod 360, g) / rMax * rad)
-                        pts.Add(New PointF(cx - r * CSng(Math.Sin(g * Math.PI / 180)), cy + r * CSng(Math.Cos(g * Math.PI / 180))))
+                If planes.Count = 0 Then planes.Add(0)
+                Dim top As Double = 0
+                For Each p In planes
+                    For g = 0 To 180
+                        top = Math.Max(top, CandelaAt(p, g))
+                        If Not ShowHalf Then top = Math.Max(top, CandelaAt((p + 180) Mod 360, g))
                     Next
+                Next
+                Dim st As Double = NiceStep(top, 4), rMax As Double = Math.Max(Math.Ceiling(top / st), 1) * st
+                Dim c = Begin(Size, Size, If(Title = "", "Candela Distribution (cd)", Title), ShowTitle, 6, If(ShowLegend, 2, 0), False)
+                Dim lm As Single = c.F.Height * 1.6F
+                Dim cx, rad As Single, cy As Single = c.R.Top + c.R.Height / 2.0F
+                If ShowHalf Then
+                    rad = Math.Min(c.R.Width - 2 * lm, c.R.Height / 2.0F - lm) : cx = c.R.Left + (c.R.Width - rad) / 2
+                Else
+                    rad = Math.Min(c.R.Width, c.R.Height) / 2.0F - lm : cx = c.R.Left + c.R.Width / 2.0F
                 End If
-                Dim col = Palette(n Mod Palette.Length)
-                If Filled Then
-                    Using b As New SolidBrush(Color.FromArgb(50, col))
-                        c.G.FillPolygon(b, pts.ToArray)
-                    End Using
-                End If
-                Using pn As New Pen(col, c.F.Height / 8.0F)
-                    c.G.DrawLines(pn, pts.ToArray)
+                Using gp As New Pen(c.GridC)
+                    Dim v As Double = st
+                    Do While v <= rMax + st / 1000
+                        Dim r = CSng(v / rMax * rad)
+                        If ShowHalf Then c.G.DrawArc(gp, cx - r, cy - r, 2 * r, 2 * r, -90, 180) Else c.G.DrawEllipse(gp, cx - r, cy - r, 2 * r, 2 * r)
+                        Txt(c, Fmt(v), cx + 2, cy - r + c.F.Height / 2.0F, c.DataC)
+                        v += st
+                    Loop
+                    For a = 0 To 180 Step 30
+                        Dim s = CSng(Math.Sin(a * Math.PI / 180)), k = CSng(Math.Cos(a * Math.PI / 180))
+                        c.G.DrawLine(gp, cx, cy, cx + rad * s, cy + rad * k)
+                        Txt(c, a & "°", cx + (rad + lm / 2) * s, cy + (rad + lm / 2) * k, c.DataC, 1)
+                        If Not ShowHalf And a Mod 180 <> 0 Then
+                            c.G.DrawLine(gp, cx, cy, cx - rad * s, cy + rad * k)
+                            Txt(c, a & "°", cx - (rad + lm / 2) * s, cy + (rad + lm / 2) * k, c.DataC, 1)
+                        End If
+                    Next
                 End Using
-                names.Add(If(n = mi, "Max ", "") & Fmt(p) & If(ShowHalf, "°", "-" & Fmt((p + 180) Mod 360) & "°"))
-            Next
-            If ShowLegend Then
-                names.Add("Max " & Fmt(MaxCd) & " cd")
-                Legend(c, names, 0, planes.Count)
-            End If
-            Return Finish(c)
+                Dim names As New List(Of String)
+                For n = 0 To planes.Count - 1
+                    Dim p = planes(n)
+                    Dim pts As New List(Of PointF)
+                    For g = 0 To 180
+                        Dim r = CSng(CandelaAt(p, g) / rMax * rad)
+                        pts.Add(New PointF(cx + r * CSng(Math.Sin(g * Math.PI / 180)), cy + r * CSng(Math.Cos(g * Math.PI / 180))))
+                    Next
+                    If Not ShowHalf Then
+                        For g = 180 To 0 Step -1
+                            Dim r = CSng(CandelaAt((p + 180) Mod 360, g) / rMax * rad)
+                            pts.Add(New PointF(cx - r * CSng(Math.Sin(g * Math.PI / 180)), cy + r * CSng(Math.Cos(g * Math.PI / 180))))
+                        Next
+                    End If
+                    Dim col = Palette(n Mod Palette.Length)
+                    If Filled Then
+                        Using b As New SolidBrush(Color.FromArgb(50, col))
+                            c.G.FillPolygon(b, pts.ToArray)
+                        End Using
+                    End If
+                    Using pn As New Pen(col, c.F.Height / 8.0F)
+                        c.G.DrawLines(pn, pts.ToArray)
+                    End Using
+                    names.Add(If(n = mi, "Max ", "") & Fmt(p) & If(ShowHalf, "°", "-" & Fmt((p + 180) Mod 360) & "°"))
+                Next
+                If ShowLegend Then
+                    names.Add("Max " & Fmt(MaxCd) & " cd")
+                    Legend(c, names, 0, planes.Count)
+                End If
+                Return Finish(c)
+            End Function)
         End Function
 
         ''' <summary>The 0° and 90° planes (and the maximum plane) as candela against gamma;
         ''' gamma runs to 180 when the file has light above 90.</summary>
         Public Function MakeLineChartToImage(ByVal ShowMaxPlane As Boolean, ByVal Title As String, ByVal ShowTitle As Boolean, ByVal ShowLegend As Boolean, ByVal Size As Integer, ByVal ForScreen As Boolean) As Image
-            Dim planes As New List(Of Double) From {0, 90}
-            If ShowMaxPlane Then planes.Add(MaxCdC)
-            Dim top As Double = 0, gMax As Integer = 90
-            For Each p In planes
-                For g = 0 To 180
-                    Dim v = CandelaAt(p, g)
-                    top = Math.Max(top, v)
-                    If g > 90 And v > MaxCd * 0.005 Then gMax = 180
+            Return OnWindowThread(Function()
+                Dim planes As New List(Of Double) From {0, 90}
+                If ShowMaxPlane Then planes.Add(MaxCdC)
+                Dim top As Double = 0, gMax As Integer = 90
+                For Each p In planes
+                    For g = 0 To 180
+                        Dim v = CandelaAt(p, g)
+                        top = Math.Max(top, v)
+                        If g > 90 And v > MaxCd * 0.005 Then gMax = 180
+                    Next
                 Next
-            Next
-            Dim st As Double = NiceStep(top, 5), yMax As Double = Math.Max(Math.Ceiling(top / st), 1) * st
-            Dim c = Begin(Size, Size, If(Title = "", "Candela Distribution (cd)", Title), ShowTitle, 40, If(ShowLegend, 3, 1), False)
-            Axes(c, 0, gMax, gMax / 6, 0, yMax, st)
-            Dim names As New List(Of String)
-            For n = 0 To planes.Count - 1
-                Dim pts As New List(Of PointF)
-                For g = 0 To gMax
-                    pts.Add(New PointF(c.PX(g), c.PY(CandelaAt(planes(n), g))))
+                Dim st As Double = NiceStep(top, 5), yMax As Double = Math.Max(Math.Ceiling(top / st), 1) * st
+                Dim c = Begin(Size, Size, If(Title = "", "Candela Distribution (cd)", Title), ShowTitle, 40, If(ShowLegend, 3, 1), False)
+                Axes(c, 0, gMax, gMax / 6, 0, yMax, st)
+                Dim names As New List(Of String)
+                For n = 0 To planes.Count - 1
+                    Dim pts As New List(Of PointF)
+                    For g = 0 To gMax
+                        pts.Add(New PointF(c.PX(g), c.PY(CandelaAt(planes(n), g))))
+                    Next
+                    Using pn As New Pen(Palette(n), c.F.Height / 8.0F)
+                        c.G.DrawLines(pn, pts.ToArray)
+                    End Using
+                    names.Add(If(n = 2, "Max C ", "C ") & Fmt(planes(n)) & "°")
                 Next
-                Using pn As New Pen(Palette(n), c.F.Height / 8.0F)
-                    c.G.DrawLines(pn, pts.ToArray)
-                End Using
-                names.Add(If(n = 2, "Max C ", "C ") & Fmt(planes(n)) & "°")
-            Next
-            If ShowLegend Then
-                names.Add("Vertical angle (°) / cd, max " & Fmt(MaxCd))
-                Legend(c, names, 1, planes.Count)
-            End If
-            Return Finish(c)
+                If ShowLegend Then
+                    names.Add("Vertical angle (°) / cd, max " & Fmt(MaxCd))
+                    Legend(c, names, 1, planes.Count)
+                End If
+                Return Finish(c)
+            End Function)
         End Function
 
         ''' <summary>Horizontal illuminance at the mounting height on a grid of half-width
         ''' GridWidth (distance units) around the luminaire.</summary>
         Public Function MakeISOFCChartToImage(ByVal Title As String, ByVal MountingHeight As Double, ByVal GridWidth As Double, ByVal LineValues As String, ByVal IsoLines As Boolean, ByVal ShadedArea As Boolean, ByVal Roadway As Boolean, ByVal LLF As Double, ByVal ShadeColor As Integer, ByVal UseMaxCd As Boolean, ByVal UseHalfMaxCd As Boolean, ByVal ShowTitle As Boolean, ByVal ShowLegend As Boolean, ByVal Size As Integer, ByVal ForScreen As Boolean) As Image
-            Return IsoFC(Title, MountingHeight, GridWidth, -1, LineValues, IsoLines, ShadedArea, Roadway, LLF, ShadeColor, UseMaxCd, UseHalfMaxCd, 0, -1, -1, ShowTitle, ShowLegend, Size, ForScreen)
+            Return OnWindowThread(Function() IsoFC(Title, MountingHeight, GridWidth, -1, LineValues, IsoLines, ShadedArea, Roadway, LLF, ShadeColor, UseMaxCd, UseHalfMaxCd, 0, -1, -1, ShowTitle, ShowLegend, Size, ForScreen))
         End Function
 
         ''' <summary>The large iso-illuminance chart: the luminaire tilted by Tilt degrees about
@@ -147,7 +151,7 @@ Namespace PhotomControl1
         ''' marked pixel X, Y is written on it. Drawn at 1.4 times Size (406 for 290), which the
         ''' viewer's picture box fits.</summary>
         Public Function MakeISOFCChartLRGToImage(ByVal Title As String, ByVal MountingHeight As Double, ByVal GridWidth As Double, ByVal LineValues As String, ByVal Tilt As Double, ByVal LuminaireY As Double, ByVal X As Integer, ByVal Y As Integer, ByVal Roadway As Boolean, ByVal UseMaxCd As Boolean, ByVal LLF As Double, ByVal ShowTitle As Boolean, ByVal ShowLegend As Boolean, ByVal Size As Integer, ByVal ForScreen As Boolean) As Image
-            Return IsoFC(Title, MountingHeight, GridWidth, LuminaireY, LineValues, True, False, Roadway, LLF, 0, UseMaxCd, False, Tilt, X, Y, ShowTitle, ShowLegend, CInt(Size * 1.4), ForScreen)
+            Return OnWindowThread(Function() IsoFC(Title, MountingHeight, GridWidth, LuminaireY, LineValues, True, False, Roadway, LLF, 0, UseMaxCd, False, Tilt, X, Y, ShowTitle, ShowLegend, CInt(Size * 1.4), ForScreen))
         End Function
 
         ' Grid X -W..W, Y 0..2W, the luminaire at (0, LumY); LumY < 0 centres it (Y -W..W). Its C0
@@ -256,123 +260,131 @@ Namespace PhotomControl1
         ''' <summary>Lines at the given percentages of maximum candela over C 0-360 and gamma
         ''' 0..MaxAngle (downward).</summary>
         Public Function MakeISOCAChartToImage(ByVal Title As String, ByVal Values As String, ByVal ShowMax As Boolean, ByVal ShowTitle As Boolean, ByVal ShowLegend As Boolean, ByVal Size As Integer, ByVal ForScreen As Boolean, ByVal MaxAngle As Single) As Image
-            ' The range widens to 180 when the maximum lies beyond it (an uplight).
-            If MaxAngle <= 0 Or MaxAngle > 180 Or MaxCdGamma > MaxAngle Then MaxAngle = 180
-            Dim levels = ParseValues(Values)
-            If levels.Count = 0 Then levels = ParseValues("90,75,60,50,40,30,20,10")
-            Dim xs(72), ys(36), f(72, 36) As Double
-            For i = 0 To 72
-                xs(i) = i * 5
-                For j = 0 To 36
-                    ys(j) = j * MaxAngle / 36
-                    f(i, j) = CandelaAt(xs(i) Mod 360, ys(j)) / Math.Max(MaxCd, 0.000001) * 100
+            Return OnWindowThread(Function()
+                ' The range widens to 180 when the maximum lies beyond it (an uplight).
+                If MaxAngle <= 0 Or MaxAngle > 180 Or MaxCdGamma > MaxAngle Then MaxAngle = 180
+                Dim levels = ParseValues(Values)
+                If levels.Count = 0 Then levels = ParseValues("90,75,60,50,40,30,20,10")
+                Dim xs(72), ys(36), f(72, 36) As Double
+                For i = 0 To 72
+                    xs(i) = i * 5
+                    For j = 0 To 36
+                        ys(j) = j * MaxAngle / 36
+                        f(i, j) = CandelaAt(xs(i) Mod 360, ys(j)) / Math.Max(MaxCd, 0.000001) * 100
+                    Next
                 Next
-            Next
-            Dim c = Begin(Size, Size, If(Title = "", "Iso-Candela (% of max cd)", Title), ShowTitle, 30, If(ShowLegend, 3, 1), False)
-            Axes(c, 0, 360, 60, MaxAngle, 0, NiceStep(MaxAngle, 6))
-            For k = 0 To levels.Count - 1
-                Using pn As New Pen(Palette(k Mod Palette.Length), c.F.Height / 9.0F)
-                    Dim q = Contour(c, f, xs, ys, levels(k), pn)
-                    If q.X >= 0 Then Txt(c, Fmt(levels(k)) & "%", q.X - 1, q.Y - c.F.Height / 2.0F, Palette(k Mod Palette.Length), 2)
-                End Using
-            Next
-            If ShowMax And MaxCdGamma <= MaxAngle Then Mark(c, c.PX(MaxCdC), c.PY(MaxCdGamma), "Max", c.DataC)
-            If ShowLegend Then Legend(c, New List(Of String) From {"C (°) across, gamma (°) down", "100% = " & Fmt(MaxCd) & " cd"}, 1, 0)
-            Return Finish(c)
+                Dim c = Begin(Size, Size, If(Title = "", "Iso-Candela (% of max cd)", Title), ShowTitle, 30, If(ShowLegend, 3, 1), False)
+                Axes(c, 0, 360, 60, MaxAngle, 0, NiceStep(MaxAngle, 6))
+                For k = 0 To levels.Count - 1
+                    Using pn As New Pen(Palette(k Mod Palette.Length), c.F.Height / 9.0F)
+                        Dim q = Contour(c, f, xs, ys, levels(k), pn)
+                        If q.X >= 0 Then Txt(c, Fmt(levels(k)) & "%", q.X - 1, q.Y - c.F.Height / 2.0F, Palette(k Mod Palette.Length), 2)
+                    End Using
+                Next
+                If ShowMax And MaxCdGamma <= MaxAngle Then Mark(c, c.PX(MaxCdC), c.PY(MaxCdGamma), "Max", c.DataC)
+                If ShowLegend Then Legend(c, New List(Of String) From {"C (°) across, gamma (°) down", "100% = " & Fmt(MaxCd) & " cd"}, 1, 0)
+                Return Finish(c)
+            End Function)
         End Function
 
         ''' <summary>Coefficient of utilization (%) against room cavity ratio 0-10 for a few
         ''' ceiling/wall/floor reflectance sets.</summary>
         Public Function MakeCOUCurveToImage(ByVal Title As String, ByVal ShowTitle As Boolean, ByVal ShowLegend As Boolean, ByVal Size As Integer, ByVal ForScreen As Boolean) As Image
-            Dim sets(,) As Integer = {{80, 70, 20}, {80, 50, 20}, {50, 30, 20}, {30, 10, 20}, {0, 0, 0}}
-            Dim cu(4, 10) As Double, top As Double = 0
-            For s = 0 To 4
-                For k = 0 To 10
-                    cu(s, k) = CoefficientOfUtilization(k, sets(s, 0) / 100, sets(s, 1) / 100, sets(s, 2) / 100) * 100
-                    top = Math.Max(top, cu(s, k))
+            Return OnWindowThread(Function()
+                Dim sets(,) As Integer = {{80, 70, 20}, {80, 50, 20}, {50, 30, 20}, {30, 10, 20}, {0, 0, 0}}
+                Dim cu(4, 10) As Double, top As Double = 0
+                For s = 0 To 4
+                    For k = 0 To 10
+                        cu(s, k) = CoefficientOfUtilization(k, sets(s, 0) / 100, sets(s, 1) / 100, sets(s, 2) / 100) * 100
+                        top = Math.Max(top, cu(s, k))
+                    Next
                 Next
-            Next
-            Dim st As Double = NiceStep(top, 5), yMax As Double = Math.Max(Math.Ceiling(top / st), 1) * st
-            Dim c = Begin(Size, Size, If(Title = "", "Coefficients of Utilization", Title), ShowTitle, 34, If(ShowLegend, 3, 1), False)
-            Axes(c, 0, 10, 1, 0, yMax, st)
-            Dim names As New List(Of String)
-            For s = 0 To 4
-                Dim pts As New List(Of PointF)
-                For k = 0 To 10
-                    pts.Add(New PointF(c.PX(k), c.PY(cu(s, k))))
+                Dim st As Double = NiceStep(top, 5), yMax As Double = Math.Max(Math.Ceiling(top / st), 1) * st
+                Dim c = Begin(Size, Size, If(Title = "", "Coefficients of Utilization", Title), ShowTitle, 34, If(ShowLegend, 3, 1), False)
+                Axes(c, 0, 10, 1, 0, yMax, st)
+                Dim names As New List(Of String)
+                For s = 0 To 4
+                    Dim pts As New List(Of PointF)
+                    For k = 0 To 10
+                        pts.Add(New PointF(c.PX(k), c.PY(cu(s, k))))
+                    Next
+                    Using pn As New Pen(Palette(s), c.F.Height / 8.0F)
+                        c.G.DrawLines(pn, pts.ToArray)
+                    End Using
+                    names.Add(sets(s, 0) & "/" & sets(s, 1) & "/" & sets(s, 2))
                 Next
-                Using pn As New Pen(Palette(s), c.F.Height / 8.0F)
-                    c.G.DrawLines(pn, pts.ToArray)
-                End Using
-                names.Add(sets(s, 0) & "/" & sets(s, 1) & "/" & sets(s, 2))
-            Next
-            If ShowLegend Then
-                names.Add("CU % against RCR, reflectances C/W/F")
-                Legend(c, names, 1, 5)
-            End If
-            Return Finish(c)
+                If ShowLegend Then
+                    names.Add("CU % against RCR, reflectances C/W/F")
+                    Legend(c, names, 1, 5)
+                End If
+                Return Finish(c)
+            End Function)
         End Function
 
         ''' <summary>The beam (BeamType not 0: 50%) or field (0: 10%) cone below the luminaire:
         ''' its diameter in the given plane and the plane 90° on, and the centre illuminance, at
         ''' five distances up to MountingHeight.</summary>
         Public Function MakeIllConePlotToImage(ByVal Title As String, ByVal MountingHeight As Double, ByVal BeamType As Integer, ByVal ShowTitle As Boolean, ByVal ShowLegend As Boolean, ByVal Size As Integer, ByVal ForScreen As Boolean, ByVal Plane As Single) As Image
-            If MountingHeight <= 0 Then MountingHeight = 10
-            Dim kind As String = If(BeamType <> 0, "Beam (50%)", "Field (10%)")
-            Dim a1 = BeamSpread(If(BeamType <> 0, 0.5, 0.1), Plane Mod 360), a2 = BeamSpread(If(BeamType <> 0, 0.5, 0.1), (Plane + 90) Mod 360)
-            Dim i0 = CandelaAt(Plane Mod 360, 0)
-            Dim c = Begin(Size, Size, If(Title = "", "Illuminance Cone: " & kind, Title), ShowTitle, 6, If(ShowLegend, 2, 0), False)
-            Dim half = Math.Tan(Math.Min(Math.Max(a1, a2), 170) / 2 * Math.PI / 180) * MountingHeight
-            ' The cone is drawn narrower than true when wide; the figures beside it are exact.
-            Dim coneW As Single = c.R.Width * 0.3F, top As Single = c.R.Top + c.F.Height * 2, ax As Single = c.R.Left + coneW / 2 + 4
-            Dim sc = (c.R.Bottom - 6 - top) / MountingHeight, sx = Math.Min(sc, (coneW / 2) / Math.Max(half, 0.000001))
-            Dim tx As Single = c.R.Left + coneW + 8, cw As Single = (c.R.Right - tx) / 3
-            Txt(c, "Dist. " & DistanceTag, tx, top - c.F.Height, c.TitleC)
-            Txt(c, "Ø " & DistanceTag, tx + cw * 0.75F, top - c.F.Height, c.TitleC)
-            Txt(c, IllumTag, tx + 2.2F * cw, top - c.F.Height, c.TitleC)
-            Using gp As New Pen(c.GridC), bp As New Pen(Palette(1), c.F.Height / 8.0F)
-                c.G.DrawLine(bp, ax, top, CSng(ax - half * sx), CSng(top + MountingHeight * sc))
-                c.G.DrawLine(bp, ax, top, CSng(ax + half * sx), CSng(top + MountingHeight * sc))
-                For k = 1 To 5
-                    Dim d = MountingHeight * k / 5, y = CSng(top + d * sc)
-                    Dim d1 = 2 * d * Math.Tan(Math.Min(a1, 179) / 2 * Math.PI / 180), d2 = 2 * d * Math.Tan(Math.Min(a2, 179) / 2 * Math.PI / 180)
-                    Dim e = i0 / (d / DistanceFactor) ^ 2
-                    If LCase(IllumTag) = "fc" Then e /= 10.7639
-                    c.G.DrawLine(gp, c.R.Left + 2, y, c.R.Right - 2, y)
-                    Txt(c, Fmt(d), tx, y - c.F.Height / 2.0F, c.DataC)
-                    Txt(c, Fmt(d1) & If(Math.Abs(d1 - d2) > 0.01 * d1, " x " & Fmt(d2), ""), tx + cw * 0.75F, y - c.F.Height / 2.0F, c.DataC)
-                    Txt(c, Fmt(e), tx + 2.2F * cw, y - c.F.Height / 2.0F, c.DataC)
-                Next
-            End Using
-            Using b As New SolidBrush(c.BorderC)
-                c.G.FillRectangle(b, ax - 6, top - 4, 12, 4)
-            End Using
-            If ShowLegend Then Legend(c, New List(Of String) From {kind & " angle " & Fmt(a1) & "° x " & Fmt(a2) & "°", "Centre " & Fmt(i0) & " cd"}, 0, 0)
-            Return Finish(c)
+            Return OnWindowThread(Function()
+                If MountingHeight <= 0 Then MountingHeight = 10
+                Dim kind As String = If(BeamType <> 0, "Beam (50%)", "Field (10%)")
+                Dim a1 = BeamSpread(If(BeamType <> 0, 0.5, 0.1), Plane Mod 360), a2 = BeamSpread(If(BeamType <> 0, 0.5, 0.1), (Plane + 90) Mod 360)
+                Dim i0 = CandelaAt(Plane Mod 360, 0)
+                Dim c = Begin(Size, Size, If(Title = "", "Illuminance Cone: " & kind, Title), ShowTitle, 6, If(ShowLegend, 2, 0), False)
+                Dim half = Math.Tan(Math.Min(Math.Max(a1, a2), 170) / 2 * Math.PI / 180) * MountingHeight
+                ' The cone is drawn narrower than true when wide; the figures beside it are exact.
+                Dim coneW As Single = c.R.Width * 0.3F, top As Single = c.R.Top + c.F.Height * 2, ax As Single = c.R.Left + coneW / 2 + 4
+                Dim sc = (c.R.Bottom - 6 - top) / MountingHeight, sx = Math.Min(sc, (coneW / 2) / Math.Max(half, 0.000001))
+                Dim tx As Single = c.R.Left + coneW + 8, cw As Single = (c.R.Right - tx) / 3
+                Txt(c, "Dist. " & DistanceTag, tx, top - c.F.Height, c.TitleC)
+                Txt(c, "Ø " & DistanceTag, tx + cw * 0.75F, top - c.F.Height, c.TitleC)
+                Txt(c, IllumTag, tx + 2.2F * cw, top - c.F.Height, c.TitleC)
+                Using gp As New Pen(c.GridC), bp As New Pen(Palette(1), c.F.Height / 8.0F)
+                    c.G.DrawLine(bp, ax, top, CSng(ax - half * sx), CSng(top + MountingHeight * sc))
+                    c.G.DrawLine(bp, ax, top, CSng(ax + half * sx), CSng(top + MountingHeight * sc))
+                    For k = 1 To 5
+                        Dim d = MountingHeight * k / 5, y = CSng(top + d * sc)
+                        Dim d1 = 2 * d * Math.Tan(Math.Min(a1, 179) / 2 * Math.PI / 180), d2 = 2 * d * Math.Tan(Math.Min(a2, 179) / 2 * Math.PI / 180)
+                        Dim e = i0 / (d / DistanceFactor) ^ 2
+                        If LCase(IllumTag) = "fc" Then e /= 10.7639
+                        c.G.DrawLine(gp, c.R.Left + 2, y, c.R.Right - 2, y)
+                        Txt(c, Fmt(d), tx, y - c.F.Height / 2.0F, c.DataC)
+                        Txt(c, Fmt(d1) & If(Math.Abs(d1 - d2) > 0.01 * d1, " x " & Fmt(d2), ""), tx + cw * 0.75F, y - c.F.Height / 2.0F, c.DataC)
+                        Txt(c, Fmt(e), tx + 2.2F * cw, y - c.F.Height / 2.0F, c.DataC)
+                    Next
+                End Using
+                Using b As New SolidBrush(c.BorderC)
+                    c.G.FillRectangle(b, ax - 6, top - 4, 12, 4)
+                End Using
+                If ShowLegend Then Legend(c, New List(Of String) From {kind & " angle " & Fmt(a1) & "° x " & Fmt(a2) & "°", "Centre " & Fmt(i0) & " cd"}, 0, 0)
+                Return Finish(c)
+            End Function)
         End Function
 
         ''' <summary>Bars of the lumens in the LCS zones, with their share of the total.</summary>
         Public Function MakeLCSGraphToImage(ByVal Title As String, ByVal ShowPercent As Boolean, ByVal Alpha As Single, ByVal ShowTitle As Boolean, ByVal ShowLegend As Boolean, ByVal Size As Integer, ByVal ForScreen As Boolean) As Image
-            Dim z = LCSZoneLumens()
-            Dim tot As Double = 0, top As Double = 0
-            For Each kv In z
-                tot += kv.Value : top = Math.Max(top, kv.Value)
-            Next
-            Dim st As Double = NiceStep(top * 1.1, 5), yMax As Double = Math.Max(Math.Ceiling(top * 1.1 / st), 1) * st
-            Dim c = Begin(Size, Size, If(Title = "", "LCS Zone Lumens", Title), ShowTitle, 40, If(ShowLegend, 2, 1), False)
-            Axes(c, 0, z.Count, 0, 0, yMax, st)
-            Dim al = CInt(Math.Min(Math.Max(Alpha, 1), 255))
-            For i = 0 To z.Count - 1
-                Dim col = Palette(1 + "FBU".IndexOf(z(i).Key(0)))
-                Using b As New SolidBrush(Color.FromArgb(al, col))
-                    Dim x0 = c.PX(i + 0.15), yv = c.PY(z(i).Value)
-                    c.G.FillRectangle(b, x0, yv, c.PX(i + 0.85) - x0, c.R.Bottom - yv)
-                End Using
-                Txt(c, z(i).Key, c.PX(i + 0.5), c.R.Bottom + c.F.Height * 0.6F, c.DataC, 1)
-                If ShowPercent And tot > 0 Then Txt(c, Format(z(i).Value / tot * 100, "0.#") & "%", c.PX(i + 0.5), c.PY(z(i).Value) - c.F.Height / 2.0F, c.DataC, 1)
-            Next
-            If ShowLegend Then Legend(c, New List(Of String) From {"Lumens by zone, total " & Fmt(tot) & " lm"}, 1, 0)
-            Return Finish(c)
+            Return OnWindowThread(Function()
+                Dim z = LCSZoneLumens()
+                Dim tot As Double = 0, top As Double = 0
+                For Each kv In z
+                    tot += kv.Value : top = Math.Max(top, kv.Value)
+                Next
+                Dim st As Double = NiceStep(top * 1.1, 5), yMax As Double = Math.Max(Math.Ceiling(top * 1.1 / st), 1) * st
+                Dim c = Begin(Size, Size, If(Title = "", "LCS Zone Lumens", Title), ShowTitle, 40, If(ShowLegend, 2, 1), False)
+                Axes(c, 0, z.Count, 0, 0, yMax, st)
+                Dim al = CInt(Math.Min(Math.Max(Alpha, 1), 255))
+                For i = 0 To z.Count - 1
+                    Dim col = Palette(1 + "FBU".IndexOf(z(i).Key(0)))
+                    Using b As New SolidBrush(Color.FromArgb(al, col))
+                        Dim x0 = c.PX(i + 0.15), yv = c.PY(z(i).Value)
+                        c.G.FillRectangle(b, x0, yv, c.PX(i + 0.85) - x0, c.R.Bottom - yv)
+                    End Using
+                    Txt(c, z(i).Key, c.PX(i + 0.5), c.R.Bottom + c.F.Height * 0.6F, c.DataC, 1)
+                    If ShowPercent And tot > 0 Then Txt(c, Format(z(i).Value / tot * 100, "0.#") & "%", c.PX(i + 0.5), c.PY(z(i).Value) - c.F.Height / 2.0F, c.DataC, 1)
+                Next
+                If ShowLegend Then Legend(c, New List(Of String) From {"Lumens by zone, total " & Fmt(tot) & " lm"}, 1, 0)
+                Return Finish(c)
+            End Function)
         End Function
 
         ''' <summary>Saves the image as PNG; False when it cannot.</summary>
@@ -389,6 +401,14 @@ Namespace PhotomControl1
         End Function
 
         ' ---- drawing helpers ----
+
+        ' Runs a plot's drawing on the program's window thread: libgdiplus's text drawing (pango)
+        ' crashes when a report thread draws text while the windows paint theirs.
+        Private Shared Function OnWindowThread(ByVal Draw As Func(Of Image)) As Image
+            Dim w As Form = If(Application.OpenForms.Count > 0, Application.OpenForms(0), Nothing)
+            If w Is Nothing OrElse Not w.IsHandleCreated OrElse Not w.InvokeRequired Then Return Draw()
+            Return CType(w.Invoke(Draw), Image)
+        End Function
 
         ' A W x H image in the session's gradient with its title; the plot area leaves LeftM
         ' pixels (at size 290) on the left and Lines text lines below; Square makes it square.
