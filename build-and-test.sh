@@ -5,13 +5,18 @@
 # session.
 set -uo pipefail
 cd "$(dirname "$0")"
+# One virtual display serves every class: an xvfb-run started anew for each class now and then
+# handed over a display that could not be opened.
+if [ -z "${TESTS_DISPLAY_SET:-}" ]; then
+  TESTS_DISPLAY_SET=1 exec xvfb-run -a -s "-screen 0 1280x1024x24" "$0" "$@"
+fi
 dotnet build PhotomPro.sln -c Debug || exit 1
 out=tests/bin/Debug/net48
 export MONO_IOMAP=all
 : > "$out/results.txt"
 rc=0
 for class in $(grep -ho '^Public Class [A-Za-z]*Tests' tests/*.vb | awk '{print $3}'); do
-  xvfb-run -a -s "-screen 0 1280x1024x24" mono "$out/xunit.console.exe" "$out/PhotomPro.Tests.dll" \
+  mono "$out/xunit.console.exe" "$out/PhotomPro.Tests.dll" \
     -noshadow -appdomains denied -parallel none -class "PhotomPro.Tests.$class" | tee -a "$out/results.txt"
   [ "${PIPESTATUS[0]}" = 0 ] || rc=1
 done
