@@ -77,8 +77,8 @@ Public Class jSearchControl
         _Label.Size = New Drawing.Size(_list.Width - 32, 16)
         _Label.TabIndex = 7
         _Label.Text = ""
-        ' This turns off the cross-thread check for every control, so the search thread can set
-        ' _Label.Text and add list items directly.
+        ' This turns off the cross-thread check for every control; the search thread still hands
+        ' each change of the list, its label and its progress drawing to this control's thread.
         Control.CheckForIllegalCrossThreadCalls = False
         _Label.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
         _list.Controls.Add(_Label)
@@ -116,7 +116,7 @@ Public Class jSearchControl
         ' checked in reverse order. The progress step runs for every file, including ones whose
         ' extension is skipped.
         While (count > 0)
-            Me.ProgressChange2()
+            OnOwnThread(AddressOf ProgressChange2)
             count -= 1
             fName = files(startIndex + count)
             If fName.ToUpper.EndsWith(".IES") Or _
@@ -151,7 +151,13 @@ Public Class jSearchControl
                 End If
             End If
         End While
-        _list.EndUpdate()
+        OnOwnThread(AddressOf _list.EndUpdate)
+    End Sub
+
+    ''' <summary>Runs a change of the list, its label or its progress drawing on the control's own
+    ''' thread: under Mono, drawing from the search thread breaks the list.</summary>
+    Private Sub OnOwnThread(ByVal a As MethodInvoker)
+        If InvokeRequired Then Invoke(a) Else a()
     End Sub
 
     Private Sub AddMyItem(ByVal strFile As String)
@@ -178,7 +184,7 @@ Public Class jSearchControl
         item.SubItems.Add(cc.DataClass.Indoor.CIEClass)
         item.SubItems.Add(cc.DataClass.OutDoor.CutoffClassification)
         item.SubItems.Add(cc.DataClass.B.NemaTypeString)
-        _list.Items.Add(item)
+        OnOwnThread(Sub() _list.Items.Add(item))
         m_Args = New Object(0) {}
         m_Args(0) = _FileCount
         ' Invoke is synchronous, so the search thread waits here until the main window has taken
@@ -259,6 +265,13 @@ Public Class jSearchControl
     End Sub
 
     Public Sub StopSearch()
+        ' From the search thread (a file it could not read) the stop is posted, not waited for: the
+        ' control's thread may be stopping that thread already, and a later search is left running.
+        If InvokeRequired Then
+            Dim t As Thread = Thread.CurrentThread
+            BeginInvoke(New MethodInvoker(Sub() If _searchThread Is t Then StopSearch()))
+            Return
+        End If
         _Label.Visible = False
         Application.DoEvents()
         _list.EndUpdate()
@@ -310,12 +323,12 @@ Public Class jSearchControl
         End Try
 
 
-        _Label.Text = "Search: " + SearchPath + "\..."
+        OnOwnThread(Sub() _Label.Text = "Search: " + SearchPath + "\...")
         st = 0
         ct = 20
 
         ct = FileArray.Length
-        InitProgress(_Label, SearchPath + "\", ct)
+        OnOwnThread(Sub() InitProgress(_Label, SearchPath + "\", ct))
         AddFiles(FileArray, st, ct)
 
         SearchArray = Directory.GetDirectories(SearchPath)

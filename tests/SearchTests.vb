@@ -71,13 +71,17 @@ Public Class SearchTests
     End Sub
 
     <Fact>
-    Public Sub StopEndsARunningSearch()
+    Public Sub ASearchOverflowingTheListListsEveryMatchAndStopEndsOne()
         Dim many As String = PathOf("findmany")
         Directory.CreateDirectory(many)
-        For i As Integer = 1 To 60
+        For i As Integer = 1 To 80
             File.WriteAllText(Path.Combine(many, i & ".ies"), UniformIes)
         Next
         Dim s As frmSearch = OpenSearch("acme", many, True, True, True)
+        Post(Sub() s.bSearch.PerformClick())
+        Assert.True(WaitFor(Function() s.lblResults.Text.StartsWith("Found")), OpenWindows())
+        Assert.Equal("Found 80 file(s).", OnUi(Function() s.lblResults.Text))
+        Assert.Equal(80, OnUi(Function() Main.FileSearch._list.Items.Count))
         OnUi(Sub()
                  s.bSearch.PerformClick()
                  ' The search thread waits here for this thread to take its first result.
@@ -86,7 +90,7 @@ Public Class SearchTests
                  Assert.True(s.bSearch.Enabled AndAlso Not s.bStop.Enabled AndAlso Not Main.IsSearching)
              End Sub)
         Assert.True(WaitFor(Function() s.lblResults.Text.StartsWith("Found")))
-        Assert.InRange(OnUi(Function() Main.FileSearch._list.Items.Count), 0, 59)
+        Assert.InRange(OnUi(Function() Main.FileSearch._list.Items.Count), 0, 79)
         OnUi(Sub() s.bCancel.PerformClick())
     End Sub
 
