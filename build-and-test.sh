@@ -5,10 +5,10 @@
 # session.
 set -uo pipefail
 cd "$(dirname "$0")"
-# One virtual display serves every class: an xvfb-run started anew for each class now and then
-# handed over a display that could not be opened.
+# One virtual display serves every class, and it does not reset when a class's program ends (a
+# program starting during that reset could not open the display).
 if [ -z "${TESTS_DISPLAY_SET:-}" ]; then
-  TESTS_DISPLAY_SET=1 exec xvfb-run -a -s "-screen 0 1280x1024x24" "$0" "$@"
+  TESTS_DISPLAY_SET=1 exec xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" "$0" "$@"
 fi
 dotnet build PhotomPro.sln -c Debug || exit 1
 out=tests/bin/Debug/net48
