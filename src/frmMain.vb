@@ -238,6 +238,14 @@ Public Class frmMain
             For Each c As Form In MdiChildren
                 Dim w As frmMDIChild = TryCast(c, frmMDIChild)
                 If w IsNot Nothing AndAlso w.MyReportType = RepType AndAlso String.Equals(w.MyHTMLFile, HTMLFile, StringComparison.OrdinalIgnoreCase) Then
+                    ' The window takes the file, caption, title and page it is now asked to show, and
+                    ' its Enter runs again (tmrChild) to name that file in the status bar.
+                    w.MyIESFile = IESFile
+                    w.MyCaption = Caption
+                    w.Text = Caption
+                    w.MyCustomTitle = Title
+                    w.MyInsertedText = PageSource
+                    m_Entered = Nothing
                     w.Activate()
                     w.RefreshReport()
                     Exit Sub

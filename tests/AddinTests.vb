@@ -39,6 +39,12 @@ Public Class AddinTests
         Assert.Equal(frmMDIChild.ReportType.jCustomText_PI, w.MyReportType)
         Assert.Equal(jTempPath & "ExampleAddin.htm", w.MyHTMLFile)
         Assert.Contains("[MORE] description on two lines", ShownText(w))
+        ' A second press, on another report, reuses the window for that file.
+        OpenReport("sym3.ldt")
+        Click("bAdd1")
+        Assert.True(WaitFor(Function() w.AxWebBrowser1.Viewer.Text.Contains("sym3.ldt")))
+        Assert.True(WaitFor(Function() Main.ActiveMdiChild Is w AndAlso w.Text = "sym3.ldt (file info)" AndAlso Main.lblPanel1.Text.EndsWith("sym3.ldt")), OpenWindows())
+        Assert.Equal(1, OnUi(Function() Main.MdiChildren.Count(Function(c) CType(c, frmMDIChild).MyReportType = frmMDIChild.ReportType.jCustomText_PI)))
         ChooseAddin(0)
         Assert.True(WaitFor(Function() Not Main.barAdd.Visible AndAlso IPlug Is Nothing))
     End Sub

@@ -172,6 +172,14 @@ Namespace AxSHDocVw
             Return pages.ToArray
         End Function
 
+        ''' <summary>Mono's AxHost drops the messages that give a control its window's new bounds, so
+        ''' it kept its first size whatever its dock or window: they are taken here, and the page,
+        ''' docked to fill, follows.</summary>
+        Protected Overrides Sub SetBoundsCore(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal specified As BoundsSpecified)
+            MyBase.SetBoundsCore(x, y, width, height, specified)
+            UpdateBounds(x, y, width, height)
+        End Sub
+
         ''' <summary>Mono's AxHost refuses to make a handle off Windows, so Control's own CreateHandle is
         ''' called past it. A page navigated to before is shown then.</summary>
         Protected Overrides Sub CreateHandle()
