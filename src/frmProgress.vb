@@ -42,9 +42,13 @@ Public Class frmProgress
              End Sub)
     End Sub
 
-    ''' <summary>Disposed rather than closed: Mono ignores a close while a message box disables the form.</summary>
+    ''' <summary>Disposed rather than closed: Mono ignores a close while a message box disables the form.
+    ''' Mono then leaves the focus with no window, so the main window takes it back, as on Windows.</summary>
     Public Sub CloseMe()
-        Post(Sub(w) w.Dispose())
+        Post(Sub(w)
+                 w.Dispose()
+                 If Not Module1.fMain.ContainsFocus Then Module1.fMain.Activate()
+             End Sub)
     End Sub
 
 End Class
