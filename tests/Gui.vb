@@ -99,6 +99,25 @@ Friend Module Gui
         OnUi(Sub() MenuClick(command))
     End Sub
 
+    ''' <summary>Posts key presses to the focused window, into the program's message loop as the
+    ''' keyboard does (Mono's XplatUI); a key with Alt comes as its character (WM_SYSCHAR).</summary>
+    Public Sub PressKeys(ByVal ParamArray presses As Keys())
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim ui As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim msg As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.Msg")
+        Dim post As Reflection.MethodInfo = ui.GetMethod("PostMessage", flags, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        OnUi(Sub()
+                 Dim focus As Object = ui.GetMethod("GetFocus", flags).Invoke(Nothing, Nothing)
+                 For Each k As Keys In presses
+                     Dim code As Integer = k And Keys.KeyCode
+                     Dim sent As Integer()() = If(k.HasFlag(Keys.Alt), {New Integer() {&H106, AscW(Char.ToLower(ChrW(code)))}}, {New Integer() {&H100, code}, New Integer() {&H101, code}})
+                     For Each m As Integer() In sent
+                         post.Invoke(Nothing, {focus, [Enum].ToObject(msg, m(0)), New IntPtr(m(1)), IntPtr.Zero})
+                     Next
+                 Next
+             End Sub)
+    End Sub
+
     ''' <summary>Polls a condition on the GUI thread.</summary>
     Public Function WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal onUiThread As Boolean = True, Optional ByVal seconds As Integer = 30) As Boolean
         Dim until As Date = Now.AddSeconds(seconds)

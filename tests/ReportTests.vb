@@ -76,6 +76,24 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub KeysScrollThePageOfTheReportWindowInFront()
+        Dim a As frmMDIChild = OpenReport("down.ies")
+        Dim b As frmMDIChild = OpenReport("sym3.ldt")
+        Dim top As Func(Of frmMDIChild, Integer) = Function(w) w.AxWebBrowser1.Viewer.GetCharIndexFromPosition(New Drawing.Point(3, 3))
+        ' The report just built has the focus back from its progress window.
+        Assert.True(WaitFor(Function() b.AxWebBrowser1.Viewer.Focused))
+        PressKeys(Keys.Next)
+        Assert.True(WaitFor(Function() top(b) > 100))
+        ' Brought forward, the window hands its focus to the browser; Alt asks it for a mnemonic.
+        OnUi(Sub()
+                 a.Activate()
+                 a.Focus()
+             End Sub)
+        PressKeys(Keys.Escape, Keys.Alt Or Keys.X, Keys.Next)
+        Assert.True(WaitFor(Function() top(a) > 100))
+    End Sub
+
+    <Fact>
     Public Sub PictureIsInsertedAndRemoved()
         Dim w As frmMDIChild = OpenReport("uniform.ies")
         Dim pic As String = PathOf("pic.png")

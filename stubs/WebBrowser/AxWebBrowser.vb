@@ -191,5 +191,19 @@ Namespace AxSHDocVw
             m.Invoke(Nothing, {Me})
             If Pending IsNot Nothing Then BeginInvoke(New MethodInvoker(AddressOf ShowPending))
         End Sub
+
+        ''' <summary>Focus given to the browser goes on to its page, so keys scroll, select and copy the
+        ''' page rather than reach Mono's AxHost, which throws for them.</summary>
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            Const WM_SETFOCUS As Integer = &H7
+            If m.Msg = WM_SETFOCUS Then Viewer.Focus()
+            MyBase.WndProc(m)
+        End Sub
+
+        ''' <summary>An Alt key asks each control of the window for its mnemonic: the browser has none
+        ''' (Mono's AxHost throws).</summary>
+        Protected Overrides Function ProcessMnemonic(ByVal charCode As Char) As Boolean
+            Return False
+        End Function
     End Class
 End Namespace
