@@ -22,10 +22,6 @@ Public Class FavoritesTests
         Assert.True(WaitFor(Function() Not fav.Visible), OpenWindows())
     End Sub
 
-    Private Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {e})
-    End Sub
-
     <Fact>
     Public Sub FileOfTheReportIsAddedShownAndRenamedInTheEditor()
         OpenReport("uniform.ies")

@@ -99,6 +99,11 @@ Friend Module Gui
         OnUi(Sub() MenuClick(command))
     End Sub
 
+    ''' <summary>Raises a control's event through its protected On... method, on the GUI thread.</summary>
+    Public Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+        OnUi(Sub() c.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {e}))
+    End Sub
+
     ''' <summary>Posts key presses to the focused window, into the program's message loop as the
     ''' keyboard does (Mono's XplatUI); a key with Alt comes as its character (WM_SYSCHAR).</summary>
     Public Sub PressKeys(ByVal ParamArray presses As Keys())

@@ -19,10 +19,6 @@ Public Class IsoViewerTests
     End Function
 
     ''' <summary>Raises a control's event as Windows Forms does, through its protected On method.</summary>
-    Private Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
-        OnUi(Sub() GetType(Control).GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, New Object() {e}))
-    End Sub
-
     <Fact>
     Public Sub ViewerPlotsTheFileFollowsItsInputsAndOpensTheLargePlotAndItsWindow()
         OpenReport("uniform.ies")

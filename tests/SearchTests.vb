@@ -46,10 +46,6 @@ Public Class SearchTests
         Return OnUi(Function() String.Join(" ", Main.FileSearch._list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text)))
     End Function
 
-    Private Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {e})
-    End Sub
-
     <Fact>
     Public Sub ContentSearchInSubfoldersListsEachFilesClasses()
         Assert.Equal("a.ies down.ies", Search("acme", True, True, True))
