@@ -348,7 +348,7 @@ Module Module1
             If fMain.IsHandleCreated Then fMain.BeginInvoke(New Action(Of String, String, String)(AddressOf ErrorHandle), MyDesc, ERRDesc, ERRSource)
             Return
         End If
-        If ERRSource.Length > 200 Then ERRSource = Mid(ERRSource, 1, 280)
+        If ERRSource.Length > 200 Then ERRSource = Mid(ERRSource, 1, 200)
         Dim MySource As String
         ' If a part is empty, its variable stays Nothing, and VB concatenates Nothing as an empty
         ' string, so the message simply drops that line.
@@ -390,8 +390,8 @@ Module Module1
     End Sub
 
     Private Sub OnPrintPreview(ByVal sender As Object, ByVal e As System.EventArgs)
-        Cursor.Current = Cursors.WaitCursor
         If IsNothing(fMain.ActiveMdiChild) Then Exit Sub
+        Cursor.Current = Cursors.WaitCursor
         Try
             Dim MyW As frmMDIChild = fMain.ActiveMdiChild
             MyW.AxWebBrowser1.ExecWB(SHDocVw.OLECMDID.OLECMDID_PRINTPREVIEW, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_PROMPTUSER)
@@ -403,8 +403,8 @@ Module Module1
     End Sub
 
     Private Sub OnPrintSetup(ByVal sender As Object, ByVal e As System.EventArgs)
-        Cursor.Current = Cursors.WaitCursor
         If IsNothing(fMain.ActiveMdiChild) Then Exit Sub
+        Cursor.Current = Cursors.WaitCursor
         Try
             Dim MyW As frmMDIChild = fMain.ActiveMdiChild
             MyW.AxWebBrowser1.ExecWB(SHDocVw.OLECMDID.OLECMDID_PAGESETUP, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_PROMPTUSER)
@@ -418,7 +418,8 @@ Module Module1
     Public Sub OnExportHTML(ByVal sender As Object, ByVal e As System.EventArgs)
         ' In the evaluation edition the warning is shown and the export is skipped.
         If Not RegisteredProduct("Registration Warning", "Command not available", False) Then Exit Sub
-        Dim MyC As frmMDIChild = fMain.ActiveMdiChild
+        Dim MyC As frmMDIChild = TryCast(fMain.ActiveMdiChild, frmMDIChild)
+        If MyC Is Nothing Then Exit Sub
         Dim Pr As New clsExport
         Pr.ExportAsHtml(MyC.MyHTMLFile, "")
         Pr = Nothing
@@ -433,8 +434,8 @@ Module Module1
             ex.AddPicture(MyC)
             ex = Nothing
             MyC = Nothing     'Critical or other instance of report locks source file
-        Catch
-
+        Catch ex As Exception
+            ErrorHandle("The picture could not be added to the report.", ex.Message)
         End Try
 
     End Sub

@@ -243,7 +243,7 @@ L0:
                 oMsg.bodyformat = 2
                 ' The HTML passes through the clipboard and replaces whatever the user had copied.
                 ' True keeps it there after the program exits.
-                Clipboard.SetDataObject(File.OpenText(MwIsoFilename).ReadToEnd, True)
+                Clipboard.SetDataObject(File.ReadAllText(MwIsoFilename), True)
                 Application.DoEvents()
                 Dim objData2 As IDataObject
                 objData2 = Clipboard.GetDataObject()

@@ -50,6 +50,7 @@ Friend Class clsHost
     ''' it closes.
     ''' </summary>
     Public Sub Dialog_ISO(ByVal FileName As String) Implements IHost.Dialog_ISO
+        If fIsoFC IsNot Nothing Then fIsoFC.Dispose()
         fIsoFC = New frmIsoViewer
         fIsoFC.Owner = fMain
         fIsoFC.StartPosition = FormStartPosition.CenterParent

@@ -335,7 +335,7 @@ Friend Class clsReport
                         page.AppendLine("</tr></table></center>")
                         Writing1stCell = True
                     End If
-                    WritePageBreak()
+                    page.AppendLine(WritePageBreak)
                 End If
                 Writing1stCell = Not Writing1stCell
                 tblNumber += 1
@@ -532,7 +532,7 @@ Friend Class clsReport
                 Catch ex As Exception
                     'good to go...
                 Finally
-                    reader.Close()
+                    If reader IsNot Nothing Then reader.Close()
                 End Try
             End If
             Module1.fMain.Status3.Text = con.DataClass.FileFormatText
@@ -610,10 +610,11 @@ Friend Class clsReport
         If PicPath_Src <> "" And System.IO.File.Exists(PicPath_Src) = True Then
             ProgressStu = "File Copy: " & PicPath_Src
 
-            RelPath = Module1.jTempPath & FilePathName & "_0" & System.IO.Path.GetExtension(PicPath_Src)
+            ' Copied into the images folder beside the page, under the name the page's src gives.
+            RelPath = System.IO.Path.GetDirectoryName(FilePathAdd) & "\" & FilePathName & "_0" & System.IO.Path.GetExtension(PicPath_Src)
             If System.IO.File.Exists(RelPath) = True Then System.IO.File.Delete(RelPath)
             System.IO.File.Copy(PicPath_Src, RelPath)
-            RelPath = "images\" & System.IO.Path.GetFileName(PicPath_Src)
+            RelPath = "images\" & FilePathName & "_0" & System.IO.Path.GetExtension(PicPath_Src)
             Picopened = True
         End If
 
@@ -632,10 +633,15 @@ Friend Class clsReport
         If Picopened = True Then page.WriteLine("<p align=center><IMG src=""" & RelPath & """ ></p><br>")
 
         frmP.ProgressChange(ProgressStu)
-        Dim reader As New System.IO.StreamReader(nIESFileName)
-        st = reader.ReadToEnd
-        reader.Close()
-        reader = Nothing
+        ' A file that cannot be read is reported, and the page is still closed with no text.
+        Try
+            Dim reader As New System.IO.StreamReader(nIESFileName)
+            st = reader.ReadToEnd
+            reader.Close()
+            reader = Nothing
+        Catch ex As Exception
+            ErrorHandle("Error reading the photometric file.", ex.Message)
+        End Try
         ' Encoding runs before the newline swap so the inserted <BR> tags stay markup. Only CR LF
         ' pairs are swapped; bare LF line ends stay as whitespace and those lines run together in
         ' the browser.
@@ -646,6 +652,7 @@ Friend Class clsReport
 
         Try
             frmP.ProgressChange(ProgressStu)
+            cont.ParseFile(nIESFileName, True, True)
             Module1.fMain.Status3.Text = cont.DataClass.FileFormatText
         Catch
         End Try
@@ -685,12 +692,15 @@ Friend Class clsReport
             Try
                 Using fs As New IO.FileStream(MyPic, IO.FileMode.Create) : Module1.MySetting.ReportImage.Save(fs, System.Drawing.Imaging.ImageFormat.Png) : End Using
                 ' The src is fixed, so cssPath must lie in the images folder beside the page. If
-                ' saving the image throws, st stays empty and the header text is dropped as well.
+                ' saving the image throws, the error is shown and the header keeps its text.
                 st = "<img src=""images\Header.png"" border=0>"
                 If HeaderText <> "" Then
                     st = st & "<br>" & HeaderText
                 End If
-            Catch ex As Exception : End Try
+            Catch ex As Exception
+                st = HeaderText
+                ErrorHandle("The report header image could not be saved.", ex.Message)
+            End Try
         Else
             If HeaderText <> "" Then st = HeaderText
         End If
@@ -760,7 +770,7 @@ L0:
 
             cssText = InputString(z, LOF(z))
             FileClose(z)
-            ssText = "<STYLE>" & ssText & cssText & "</STYLE>"
+            ssText = ssText & "<STYLE>" & cssText & "</STYLE>"
 
         Catch
             ErrorHandle("Error loading report styles schema. The file does not exist or is invalid.", Err.Description, "")

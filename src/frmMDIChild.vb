@@ -58,10 +58,11 @@ Public Class frmMDIChild
         End Select
         End SyncLock
 
-        ' A failed navigation is ignored and the browser keeps its current page.
+        ' A failed navigation is ignored and the browser keeps its current page. The browser is
+        ' handed the page on its own thread.
         Try
             'Re-Open HTML File
-            AxWebBrowser1.Navigate(MyHTMLFile)
+            BeginInvoke(New Action(Of String)(AddressOf AxWebBrowser1.Navigate), MyHTMLFile)
         Catch ex As Exception
         End Try
 

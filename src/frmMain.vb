@@ -299,6 +299,7 @@ Public Class frmMain
     End Sub
 
     Public Sub jIsoView_Show(ByVal FileName As String)
+        If fIsoFC IsNot Nothing Then fIsoFC.Dispose()
         fIsoFC = New frmIsoViewer
         fIsoFC.Owner = Me
         fIsoFC.StartPosition = FormStartPosition.CenterParent

@@ -32,7 +32,8 @@ Public Class frmSaveAs
             vPhotom.SaveFile(txtFile.Text, cmbType.SelectedIndex, DistanceTypes.Feet)
 
         Catch ex As Exception
-            ' On any failure the dialog stays open, shows no message and its result is not OK.
+            ' On any failure the error is shown, the dialog stays open and its result is not OK.
+            ErrorHandle("The file could not be saved.", ex.Message)
             Exit Sub
         End Try
 

@@ -104,6 +104,19 @@ Public Class ReportTests
         Click("bImage2")
         Assert.Equal("", w.MyPicture)
         Assert.False(OnUi(Function() Main.bImage2.Enabled))
+        ' A source window's page finds its picture in the images folder beside it.
+        OnUi(Sub() Main.jWindow_Open(PathOf("uniform.ies"), frmMain.jRepTypes.jFileSource, False, "", ""))
+        Dim src As frmMDIChild = ActiveReport()
+        OnUi(Sub()
+                 src.MyPicture = pic
+                 src.RefreshReport()
+             End Sub)
+        Dim img As String = ""
+        Assert.True(WaitFor(Function()
+                                img = Text.RegularExpressions.Regex.Match(File.ReadAllText(src.MyHTMLFile), "<IMG src=""([^""]*)""").Groups(1).Value
+                                Return img <> ""
+                            End Function, False))
+        Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(src.MyHTMLFile), img.Replace("\", "/"))), img)
     End Sub
 
     <Fact>

@@ -43,22 +43,17 @@ Namespace AxSHDocVw
         Private WithEvents Doc As New PrintDocument
         Private PrintPos As Integer
         Private ReadOnly UIThread As Threading.Thread = Threading.Thread.CurrentThread
-        Private Pending As String
 
         Public Sub New()
             MyBase.New("8856f961-340a-11d0-a96b-00c04fd705a2")
             Controls.Add(Viewer)
         End Sub
 
-        ''' <summary>Shows the file's text; a "#name" after it scrolls to that anchor. May be called
-        ''' from any thread. An unreadable file raises NavigateError and the old page stays.</summary>
+        ''' <summary>Shows the file's text; a "#name" after it scrolls to that anchor. Like the control it
+        ''' stands for, it refuses a call from a thread other than its window's. An unreadable file
+        ''' raises NavigateError and the old page stays.</summary>
         Public Sub Navigate(ByVal URL As String)
-            If Threading.Thread.CurrentThread IsNot UIThread Then
-                ' Shown on the window's thread, at once or when its handle is made.
-                Pending = URL
-                If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf ShowPending))
-                Return
-            End If
+            If Threading.Thread.CurrentThread IsNot UIThread Then Throw New InvalidOperationException("The browser was called from another thread.")
             Dim file As String = URL, anchor As String = ""
             Dim i As Integer = URL.LastIndexOf("#"c)
             If i >= 0 AndAlso Not IO.File.Exists(URL) Then
@@ -80,12 +75,6 @@ Namespace AxSHDocVw
             Viewer.ScrollToCaret()
             Viewer.Select(If(marks.ContainsKey(anchor), marks(anchor), 0), 0)
             Viewer.ScrollToCaret()
-        End Sub
-
-        Private Sub ShowPending()
-            Dim URL As String = Pending
-            Pending = Nothing
-            If URL IsNot Nothing Then Navigate(URL)
         End Sub
 
         ''' <summary>The page's text: head, scripts, styles and tags dropped, entities decoded, line
@@ -181,7 +170,7 @@ Namespace AxSHDocVw
         End Sub
 
         ''' <summary>Mono's AxHost refuses to make a handle off Windows, so Control's own CreateHandle is
-        ''' called past it. A page navigated to before is shown then.</summary>
+        ''' called past it.</summary>
         Protected Overrides Sub CreateHandle()
             Dim m As New DynamicMethod("", Nothing, {GetType(Control)}, GetType(Control), True)
             Dim il As ILGenerator = m.GetILGenerator()
@@ -189,7 +178,6 @@ Namespace AxSHDocVw
             il.Emit(OpCodes.Call, GetType(Control).GetMethod("CreateHandle", BindingFlags.Instance Or BindingFlags.NonPublic))
             il.Emit(OpCodes.Ret)
             m.Invoke(Nothing, {Me})
-            If Pending IsNot Nothing Then BeginInvoke(New MethodInvoker(AddressOf ShowPending))
         End Sub
 
         ''' <summary>Focus given to the browser goes on to its page, so keys scroll, select and copy the
