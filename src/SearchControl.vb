@@ -171,6 +171,8 @@ Public Class jSearchControl
             cc.ParseFile(strFile, True, True)
             cc.RunCalculations(True, True)
         Catch
+            ' The search thread counted this file as found before adding it.
+            If Thread.CurrentThread Is _searchThread Then _FileCount -= 1
             Exit Sub
         End Try
         Fixture = cc.DataClass.KeyWords.LUMCAT
@@ -221,6 +223,7 @@ Public Class jSearchControl
         _Label.Visible = True
         ' The graphics object is created before the thread starts, because InitProgress and
         ' ProgressChange2 draw through g on the search thread.
+        If g IsNot Nothing Then g.Dispose()
         g = _Label.CreateGraphics
         ' Without a handle there is nothing to post completion to, so the start waits for
         ' OnHandleCreated.
@@ -392,6 +395,7 @@ Public Class jSearchControl
         Dim DoubleCopyBrush As LinearGradientBrush
         DoubleCopyBrush = New LinearGradientBrush(DoubleCopyRect, SystemColors.Window, SystemColors.Control, 1.0F)
         g.FillRectangle(DoubleCopyBrush, DoubleCopyRect)
+        DoubleCopyBrush.Dispose()
         g.DrawString(MyText, lFont, Brushes.DarkBlue, 3, 2)
         g.DrawRectangle(SystemPens.ControlDark, DoubleCopyRect)
         ' The bar is only drawn for folders with more than 30 files, and the file count is only
@@ -644,9 +648,11 @@ Public Class jTextBox
 
 
     Protected Overrides Sub OnTextChanged(ByVal e As System.EventArgs)
-        ' Trimming here keeps leading and trailing spaces out of the text while typing. The colour
-        ' only warns; the value is corrected in ValidateMe.
-        Me.Text = Trim(Me.Text)
+        ' Trimming here keeps leading spaces out of the text while typing; a space after a word
+        ' stays, so words can be typed apart. The colour only warns; the value is corrected in
+        ' ValidateMe.
+        Me.Text = Me.Text.TrimStart()
+        MyBase.OnTextChanged(e)
         If _IsNumeric Then
             If IsNumeric(Trim(Me.Text)) Then
                 Me.BackColor = SystemColors.Window
@@ -662,6 +668,7 @@ Public Class jTextBox
         End If
     End Sub
     Protected Overrides Sub OnEnter(ByVal e As System.EventArgs)
+        MyBase.OnEnter(e)
         Try
             Me.SelectAll()
         Catch ex As Exception
@@ -671,6 +678,7 @@ Public Class jTextBox
     End Sub
 
     Protected Overrides Sub OnGotFocus(ByVal e As System.EventArgs)
+        MyBase.OnGotFocus(e)
         Try
             Me.SelectAll()
         Catch ex As Exception
@@ -681,6 +689,7 @@ Public Class jTextBox
 
 
     Protected Overrides Sub OnClick(ByVal e As System.EventArgs)
+        MyBase.OnClick(e)
         ' Only the first click after focus or validation selects everything. Later clicks place
         ' the caret normally.
         If Not _SelFirst Then
@@ -695,6 +704,7 @@ Public Class jTextBox
     End Sub
 
     Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+        MyBase.OnKeyDown(e)
         Try
             If e.KeyCode = Keys.Enter Then
                 ' Enter acts as Tab, so focus moves to the next control and validation runs.
@@ -715,6 +725,7 @@ Public Class jTextBox
     End Sub
 
     Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
+        MyBase.OnLostFocus(e)
         _IsFocus = False
     End Sub
 

@@ -215,6 +215,8 @@ Public Class frmFavEdit
         Dim tIndex As Integer
 
         tPoint = ListView1.PointToClient(MousePosition)
+        ' A press on blank space starts no drag.
+        If ListView1.GetItemAt(tPoint.X, tPoint.Y) Is Nothing Then Exit Sub
         tIndex = ListView1.GetItemAt(tPoint.X, tPoint.Y).Index
         tIndex = ListView1.GetItemAt(tPoint.X, tPoint.Y).Index
         ListView1.DoDragDrop(tIndex.ToString, DragDropEffects.Copy Or DragDropEffects.Move)
@@ -235,6 +237,8 @@ Public Class frmFavEdit
         Dim tNewIndex As Integer
 
         tPoint = ListView1.PointToClient(MousePosition)
+        ' A drop on blank space below the rows moves the item to the end.
+        tNewIndex = ListView1.Items.Count
         tNewIndex = ListView1.GetItemAt(tPoint.X, tPoint.Y).Index
 
         If tOldIndex <> tNewIndex Then

@@ -75,6 +75,7 @@ Partial Public Class frmIsoViewer
 
             myPic = cc.MakeISOFCChartLRGToImage("", NumericUpDown1.Value, NumericUpDown2.Value, RepSetting.FCLineValues, NumericUpDown3.Value, NumericUpDown4.Value, Pin.X, Pin.Y, False, RepSetting.FCUseMaxCd, RepSetting.FCLLF, True, True, 290, True)
 
+            If picbox1.Image IsNot Nothing Then picbox1.Image.Dispose()
             picbox1.Image = myPic
             MyPicFile = jTempPathImg & IO.Path.GetFileNameWithoutExtension(MyFile) & "_iso.png"
             IO.Directory.CreateDirectory(jTempPathImg)
@@ -198,9 +199,9 @@ Partial Public Class frmIsoViewer
         Dim Found As Boolean
         Dim F As frmMDIChild
         ' An open window for the same file is refreshed; otherwise a new report window is opened.
-        For Each F In Me.MdiChildren
+        For Each F In fMain.MdiChildren
             If F.MyIESFile = MyFile Then
-                fMain.jWindow_Refresh("", "")
+                F.RefreshReport()
                 Found = True
                 Exit For
             End If
@@ -245,6 +246,7 @@ Partial Public Class frmIsoViewer
                 Change()
                 picbox1.SizeMode = PictureBoxSizeMode.AutoSize
             End If
+            MyF.Dispose()
         End If
 
     End Sub

@@ -45,7 +45,7 @@ Public Class frmSearch
                 End Try
             End If
         End If
-        IsSearchOpen = False
+        If Not e.Cancel Then IsSearchOpen = False
     End Sub
 
     Private Sub frmSearch_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated

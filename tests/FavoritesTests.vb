@@ -99,10 +99,15 @@ Public Class FavoritesTests
                  Cursor.Position = ed.ListView1.PointToScreen(New Point(r.X + 5, r.Y + 3))
                  Raise(ed.ListView1, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.StringFormat, "1"), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
                  Assert.Equal("cb", order())
+                 ' Dropped on the blank space below the rows, an item goes to the end.
+                 Dim last As Rectangle = ed.ListView1.Items(1).Bounds
+                 Cursor.Position = ed.ListView1.PointToScreen(New Point(last.X + 5, last.Bottom + 20))
+                 Raise(ed.ListView1, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.StringFormat, "0"), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+                 Assert.Equal("bc", order())
              End Sub)
         OnUi(Sub() ed.Command3.PerformClick())
         Assert.True(WaitFor(Function() Not ed.Visible))
-        Assert.Equal("cb", OnUi(Function() String.Join("", Main.ListView2.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))))
+        Assert.Equal("bc", OnUi(Function() String.Join("", Main.ListView2.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))))
     End Sub
 
     <Fact>

@@ -50,6 +50,8 @@ Public Class IsoViewerTests
         Assert.Equal(New Point(200, 150), MySetting.FCPoint)
         Assert.NotEqual(last, Plot(v))
         OnUi(Sub() v.Button3.PerformClick())
+        ' The report window already open for the file is rebuilt; no other opens.
+        Assert.Equal(1, OnUi(Function() Main.MdiChildren.Length))
         Dim rep As frmMDIChild = ActiveReport()
         Assert.True(WaitFor(Function() File.ReadAllText(rep.MyHTMLFile).Contains("uniform_rep_6.Png")))
         OnUi(Sub() v.Button4.PerformClick())
