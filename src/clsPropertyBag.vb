@@ -41,7 +41,7 @@ Imports System.ComponentModel
     Public StyleFile As String
 
     <Category("Advanced"), Browsable(True), [ReadOnly](False), Bindable(False), _
-      DefaultValue("Footcandle"), DesignOnly(False), _
+      DefaultValue(False), DesignOnly(False), _
       Description("Write the Cd Table on a new page.")> Public Property CdTableOnNewPage() As Boolean
         Get
             Return _CdageBreak
@@ -234,7 +234,7 @@ Public Class StylesList : Inherits System.ComponentModel.StringConverter
         Try
 
             cnt = System.IO.Directory.GetFiles(jConfigPath, "*.css").Length
-            ReDim sList(cnt)
+            ReDim sList(cnt - 1)
             Files = System.IO.Directory.GetFiles(jConfigPath, "*.css")
             For Each dataFile In Files
 

@@ -334,6 +334,7 @@ Partial Public Class frmReports
             MsgBox("Value must be numeric only.", MsgBoxStyle.Exclamation, "Editor Error")
             e.Text = ErrorVal
             e.Select()
+            Exit Sub
         End If
 
         ' The suffix is not re-added to a blank value, so an empty box stays empty.
@@ -371,7 +372,7 @@ Partial Public Class frmReports
 
             Try
                 TabStrip1.SelectedTabIndex = MySetting.MainLastPanelIndex
-                TabStrip1.SelectedTab = TabStrip1.Tabs.Item(0)
+                TabStrip1.SelectedTab = TabStrip1.Tabs.Item(MyPage)
             Catch ex As Exception
             End Try
         End If

@@ -30,8 +30,13 @@ Partial Public Class frmReports
             ' Cancel or an empty file name leaves the current header image unchanged.
             If (result = System.Windows.Forms.DialogResult.OK) And Not (.FileName = "") Then
                 file = .FileName
-                Dim img As New Bitmap(file)
-                Me.picImage.Image = CType(img, Image)
+                ' Read whole, so the file is not held open; a file that is no picture is reported.
+                Try
+                    Dim img As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(file)))
+                    Me.picImage.Image = CType(img, Image)
+                Catch ex As Exception
+                    ErrorHandle("The picture could not be opened.", ex.Message)
+                End Try
             End If
 
             .Dispose()
@@ -56,6 +61,7 @@ Partial Public Class frmReports
     Private Sub bImageClear_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles bImageClear.LinkClicked
         Try
             picImage.Image() = Nothing
+            bImageClear.Enabled = False
         Catch ex As Exception
 
         End Try

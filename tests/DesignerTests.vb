@@ -139,6 +139,11 @@ Public Class DesignerTests
         ' A second call while the designer is open does nothing.
         Post(Sub() objHost.Dialog_Reports(0))
         Assert.Equal(1, OnUi(Function() Application.OpenForms.OfType(Of frmReports).Count()))
+        ' A picked file that is no picture is reported.
+        File.WriteAllText(PathOf("bad.png"), "not a picture")
+        ClickLink(d.bImageFile, True)
+        AnswerFileDialog("Select Image File...", PathOf("bad.png"))
+        Assert.Contains("The picture could not be opened.", CloseMessage())
         ClickLink(d.LinkLabel3)
         Assert.NotNull(OnUi(Function() d.picImage.Image))
         ClickLink(d.LinkLabel5)
