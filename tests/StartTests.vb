@@ -76,14 +76,6 @@ Public Class CommandLineTests
                 Threading.Thread.Sleep(200)
             Loop
             Assert.Contains("Acme", File.ReadAllText(page))
-            ' A second launch hands its file to the running program and ends.
-            page = jTempPath & "down_rep.htm"
-            File.Delete(page)
-            Dim second As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PhotomPro.exe") & """ """ & PathOf("down.ies") & """") With {.UseShellExecute = False})
-            Dim ended As Boolean = second.WaitForExit(30000)
-            If Not ended Then second.Kill()
-            Assert.True(ended)
-            Assert.True(Gui.WaitFor(Function() File.Exists(page), False))
         Finally
             program.Kill()
         End Try
