@@ -299,12 +299,7 @@ Public Class frmMain
     End Sub
 
     Public Sub jIsoView_Show(ByVal FileName As String)
-        If fIsoFC IsNot Nothing Then fIsoFC.Dispose()
-        fIsoFC = New frmIsoViewer
-        fIsoFC.Owner = Me
-        fIsoFC.StartPosition = FormStartPosition.CenterParent
-        fIsoFC.ChangeFile(FileName)
-        fIsoFC.ShowDialog(Me)
+        objHost.Dialog_ISO(FileName)
     End Sub
 
 #End Region
