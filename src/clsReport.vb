@@ -614,7 +614,7 @@ Friend Class clsReport
             RelPath = System.IO.Path.GetDirectoryName(FilePathAdd) & "\" & FilePathName & "_0" & System.IO.Path.GetExtension(PicPath_Src)
             If System.IO.File.Exists(RelPath) = True Then System.IO.File.Delete(RelPath)
             System.IO.File.Copy(PicPath_Src, RelPath)
-            RelPath = "images\" & FilePathName & "_0" & System.IO.Path.GetExtension(PicPath_Src)
+            RelPath = "images\" & System.IO.Path.GetFileName(RelPath)
             Picopened = True
         End If
 
