@@ -36,7 +36,7 @@ Imports System.ComponentModel
 
     Private _DefColor_Color As Boolean
     Private _DefColor_BW As Boolean
-    Public _CdageBreak As Boolean
+    Public _CdPageBreak As Boolean
 
     Public StyleFile As String
 
@@ -44,10 +44,10 @@ Imports System.ComponentModel
       DefaultValue(False), DesignOnly(False), _
       Description("Write the Cd Table on a new page.")> Public Property CdTableOnNewPage() As Boolean
         Get
-            Return _CdageBreak
+            Return _CdPageBreak
         End Get
         Set(ByVal Value As Boolean)
-            _CdageBreak = Value
+            _CdPageBreak = Value
         End Set
     End Property
 
@@ -225,7 +225,6 @@ Public Class StylesList : Inherits System.ComponentModel.StringConverter
     Overloads Overrides Function GetStandardValues(ByVal context As _
         System.ComponentModel.ITypeDescriptorContext) As _
         System.ComponentModel.TypeConverter.StandardValuesCollection
-        Dim i As Integer
         Dim Files() As String
         Dim dataFile As String
         Dim cnt, cnt2 As Integer
@@ -237,8 +236,6 @@ Public Class StylesList : Inherits System.ComponentModel.StringConverter
             ReDim sList(cnt - 1)
             Files = System.IO.Directory.GetFiles(jConfigPath, "*.css")
             For Each dataFile In Files
-
-                Dim li As New ListViewItem
 
                 sList(cnt2) = System.IO.Path.GetFileName(dataFile)
                 cnt2 = cnt2 + 1

@@ -2,11 +2,11 @@ Imports System.ComponentModel
 Public Class frmOptions
     Public MyPage As Integer = 0
 
-    Private Sub btn1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles command1.Click
+    Private Sub command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles command1.Click
         Me.Close()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Each failing line is skipped and the rest still run, e.g. a stored DefFileType outside
         ' 0..1 or a MyPage past the last tab.
         On Error Resume Next

@@ -10,7 +10,7 @@ Public Class frmPlugin
         Me.Close()
     End Sub
 
-    Private Sub frmAddins_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPlugin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Apply stays disabled until a list row is selected. Enter and double-click still call
         ' ApplyPlugIn directly.
         cmd1.Enabled = False

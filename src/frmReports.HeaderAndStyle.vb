@@ -1,7 +1,4 @@
 Imports System.Drawing
-Imports System.Drawing.Drawing2D
-Imports System.Drawing.Color
-Imports Microsoft.VisualBasic.DateAndTime
 
 Partial Public Class frmReports
     Inherits System.Windows.Forms.Form
@@ -11,8 +8,6 @@ Partial Public Class frmReports
     ''' enables the clear link only when a header image is present.
     ''' </summary>
     Public Sub OpenImageFile()
-
-        Dim sFilter As String = "Port Network Graphics(*.png)|*.png; PNG | JPG image(*.jpg)|*.jpg| All Files(*.*)|*.*"
 
         Dim file As String
         Dim result As DialogResult
@@ -33,7 +28,7 @@ Partial Public Class frmReports
                 ' Read whole, so the file is not held open; a file that is no picture is reported.
                 Try
                     Dim img As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(file)))
-                    Me.picImage.Image = CType(img, Image)
+                    Me.picImage.Image = img
                 Catch ex As Exception
                     ErrorHandle("The picture could not be opened.", ex.Message)
                 End Try
@@ -51,16 +46,11 @@ Partial Public Class frmReports
 
         Me.bImageClear.Enabled = gd
 
-        Try
-        Catch ex As Exception
-
-        End Try
-
     End Sub
 
     Private Sub bImageClear_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles bImageClear.LinkClicked
         Try
-            picImage.Image() = Nothing
+            picImage.Image = Nothing
             bImageClear.Enabled = False
         Catch ex As Exception
 
@@ -71,14 +61,14 @@ Partial Public Class frmReports
         OpenImageFile()
     End Sub
 
-    Private Sub LinkLabel3_LinkClicked_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
+    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         Dim img_file As String
 
         Try
             ' jAppPath is joined without a separator, so it must already end with one.
             img_file = jAppPath & "PhotomProHeader.png"
             Dim img As New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(img_file)))
-            picImage.Image = CType(img, Image)
+            picImage.Image = img
 
             ' The image is loaded before the title, so if the title step fails the header image
             ' has already been replaced.

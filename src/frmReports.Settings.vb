@@ -12,9 +12,9 @@ Partial Public Class frmReports
     ''' </summary>
     Private Sub ControlsUpdate()
 
-        Dim sql As New clsResource
-        sql.GetReportSettings()
-        sql = Nothing
+        Dim res As New clsResource
+        res.GetReportSettings()
+        res = Nothing
 
         ' Setting SelectedIndex raises the SelectedIndexChanged handlers, and so UpdateUOM, only
         ' when the index actually changes.
@@ -159,7 +159,7 @@ Partial Public Class frmReports
             ._Keywords_Test = RepSetting.Keywords_Test
             ._Keywords_CharMisc = RepSetting.Keywords_Char
 
-            ._CdageBreak = RepSetting.CdTableOnNewPage
+            ._CdPageBreak = RepSetting.CdTableOnNewPage
 
             .ReportStyleSheet = MySetting.ReportStyleFile
         End With
@@ -281,7 +281,7 @@ Partial Public Class frmReports
         RepSetting.Keywords_Test = cBag._Keywords_Test
         RepSetting.Keywords_Char = cBag._Keywords_CharMisc
 
-        RepSetting.CdTableOnNewPage = cBag._CdageBreak
+        RepSetting.CdTableOnNewPage = cBag._CdPageBreak
 
         MySetting.ReportStyleFile = cBag.ReportStyleSheet
     End Sub
@@ -291,7 +291,7 @@ Partial Public Class frmReports
     Private Sub btn1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn1.Click
         Me.Close()
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmReports_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ControlsSave()
@@ -303,9 +303,9 @@ Partial Public Class frmReports
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ControlsSave()
-        Dim sql As New clsResource
-        sql.SaveReportSettings()
-        sql = Nothing
+        Dim res As New clsResource
+        res.SaveReportSettings()
+        res = Nothing
         Me.Close()
     End Sub
 
@@ -443,8 +443,7 @@ Partial Public Class frmReports
     End Sub
 
     Private Sub Check1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim bFlag As Boolean = Check1.Checked
-        Label6.Enabled = bFlag
+        Label6.Enabled = Check1.Checked
     End Sub
 
     Private Sub RadioButton3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -464,7 +463,7 @@ Partial Public Class frmReports
         GroupBox2.Enabled = FCCheck3.Checked
     End Sub
 
-    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles fcLink.LinkClicked
+    Private Sub fcLink_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles fcLink.LinkClicked
 
         Dim frm As frmReport2 = New frmReport2(frmReport2.DataTypes.FC)
         frm.MyPlotstr = RepSetting.FCLineValues
@@ -500,11 +499,9 @@ Partial Public Class frmReports
         '
         ControlsSave()
 
-        Dim i As MsgBoxResult
-
-        Dim sql As New clsResource
-        sql.SaveReportSettings()
-        sql = Nothing
+        Dim res As New clsResource
+        res.SaveReportSettings()
+        res = Nothing
 
     End Sub
 
@@ -517,8 +514,6 @@ Partial Public Class frmReports
     Public Function IsNumberTextBox(ByVal ctl As System.Windows.Forms.TextBox, _
                                     ByVal DefValue As String, _
                                     ByVal CanBeBlank As Boolean) As Boolean
-
-        Dim mOK As Boolean
 
         Try
             ctl.Text = Trim(ctl.Text)
@@ -551,8 +546,6 @@ Partial Public Class frmReports
     ''' </summary>
     Public Function IsNumberComboBox(ByVal ctl As System.Windows.Forms.ComboBox, _
                                             ByVal DefValue As String) As Boolean
-
-        Dim mOK As Boolean
 
         Try
             ctl.Text = Trim(ctl.Text)
@@ -615,10 +608,8 @@ Partial Public Class frmReports
         If s <> "" Then
             Dim FileName As String = jConfigPath & "\" & s & ".dtf"
             If System.IO.File.Exists(FileName) Then
-                Dim dl As MsgBoxResult = MessageBox.Show("Template already exists would you like to overwrite?", "Report Template", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
-                ' MessageBox.Show returns a DialogResult. DialogResult.No and MsgBoxResult.No both
-                ' have the value 7, so this comparison holds.
-                If dl = MsgBoxResult.No Then Exit Sub
+                Dim dl As DialogResult = MessageBox.Show("Template already exists would you like to overwrite?", "Report Template", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
+                If dl = Windows.Forms.DialogResult.No Then Exit Sub
             End If
         End If
 
@@ -646,7 +637,7 @@ Partial Public Class frmReports
 
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReports.Click
+    Private Sub mnuReports_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReports.Click
 
     End Sub
 
@@ -743,9 +734,9 @@ Partial Public Class frmReports
 
     Private Sub SaveTemplate()
         ControlsSave()
-        Dim sql As New clsResource
-        sql.SaveReportSettings()
-        sql = Nothing
+        Dim res As New clsResource
+        res.SaveReportSettings()
+        res = Nothing
 
     End Sub
 

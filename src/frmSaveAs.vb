@@ -14,8 +14,8 @@ Public Class frmSaveAs
         ' The browse dialog has OverwritePrompt off, so this check also covers paths typed by
         ' hand.
         If (IO.File.Exists(Me.txtFile.Text)) Then
-            Dim result As MsgBoxResult = MessageBox.Show("File already exists. Replace?", "File Exists", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-            If result = MsgBoxResult.Yes Then
+            Dim result As DialogResult = MessageBox.Show("File already exists. Replace?", "File Exists", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            If result = Windows.Forms.DialogResult.Yes Then
             Else
                 Exit Sub
             End If

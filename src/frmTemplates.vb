@@ -62,13 +62,13 @@ Public Class frmTemplates
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Try
-            Dim choice As MsgBoxResult
+            Dim choice As DialogResult
             Dim item As ListViewItem
             ' With no focused item, item.Text throws and the outer Catch makes the click do
             ' nothing.
             item = Me.ListView1.FocusedItem
             choice = MessageBox.Show("Are you sure you want to delete the template '" & item.Text & "'?", "Report Template", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
-            If choice = MsgBoxResult.Yes Then
+            If choice = Windows.Forms.DialogResult.Yes Then
                 Try
                     ' At least one template must remain, so deleting the last one is refused.
                     If Me.ListView1.Items.Count < 2 Then
@@ -95,9 +95,9 @@ Public Class frmTemplates
         If sNew <> "" Then
             Dim tempf As String = jConfigPath & "\" & sNew & ".dtf"
             If File.Exists(tempf) Then
-                Dim choice As MsgBoxResult
+                Dim choice As DialogResult
                 choice = MessageBox.Show("Template already exists would you like to overwrite?", "New Template", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
-                If choice = MsgBoxResult.No Then Return
+                If choice = Windows.Forms.DialogResult.No Then Return
 
             End If
             ' No file is written here; the caller gets the new name through TemplateName.
