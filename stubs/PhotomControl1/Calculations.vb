@@ -63,7 +63,7 @@ Namespace PhotomControl1
                 .LampOutputString = If(IsAbsolute, "Absolute photometry, " & Num(LuminaireLumens, "#,0") & " lm",
                     Num(NumLamps, "0") & If(NumLamps = 1, " lamp, ", " lamps, ") & Num(LumensPerLamp, "#,0") & " lm each, " & Num(LampLumens, "#,0") & " lm in all")
                 .C.MaxCdString = Num(MaxCd, "#,0") & " cd at H " & Num(MaxCdH, "0.#") & "°, V " & Num(MaxCdV, "0.#") & "°"
-                Dim f = If(FileUnits = 2, 1, 0.3048) * DistanceFactor
+                Dim f = If(FileUnits = Enums.DistanceTypes.Meters, 1, 0.3048) * DistanceFactor
                 If LumWidth = 0 AndAlso LumLength = 0 AndAlso LumHeight = 0 Then
                     .LuminousOpeningFullString = "Point"
                 Else

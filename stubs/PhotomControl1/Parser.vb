@@ -84,7 +84,7 @@ Namespace PhotomControl1
             For i = 0 To nH - 1
                 For j = 0 To nV - 1 : Cd(i, j) = nx() * mult : Next
             Next
-            If FileUnits <> 2 Then FileUnits = 1
+            If FileUnits <> Enums.DistanceTypes.Meters Then FileUnits = Enums.DistanceTypes.Feet
             IsAbsolute = LumensPerLamp < 0
         End Sub
 
@@ -92,7 +92,7 @@ Namespace PhotomControl1
         Private Sub ParseLDT(ByVal L() As String)
             Dim f As Func(Of Integer, Double) = Function(k) ToNum(L(k).Replace(","c, "."c))
             DataClass.FileFormatText = "EULUMDAT"
-            PhotometricType = 1 : FileUnits = 2
+            PhotometricType = 1 : FileUnits = Enums.DistanceTypes.Meters
             Dim isym = CInt(f(2)), mc = CInt(f(3)), ng = CInt(f(5)), ns = CInt(f(25))
             Dim names = {"MANUFAC", "TEST", "LUMINAIRE", "LUMCAT", "TESTDATE", "LAMP"}, at = {0, 7, 8, 9, 11, 26 + ns}
             For k = 0 To 5
@@ -148,7 +148,7 @@ Namespace PhotomControl1
                 Next
             End If
             Dim u = If(Units = Enums.DistanceTypes.Meters, 2, 1)
-            Dim s = If(u = FileUnits, 1, If(u = 2, 0.3048, 1 / 0.3048))
+            Dim s = If(u = FileUnits, 1, If(u = Enums.DistanceTypes.Meters, 0.3048, 1 / 0.3048))
             Dim sb As New Text.StringBuilder("IESNA:LM-63-2002" & vbCrLf)
             Dim ks = New List(Of String())(Keys)
             For Each req In {"TEST", "TESTLAB", "ISSUEDATE", "MANUFAC"}

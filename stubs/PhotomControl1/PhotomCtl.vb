@@ -21,7 +21,7 @@ Namespace PhotomControl1
         Friend IsAbsolute As Boolean
         Friend ZonalLumens10(), ZonalLumens5() As Double
         ' 1 feet, 2 metres; the luminous opening in those units.
-        Friend FileUnits As Integer = 1
+        Friend FileUnits As Integer = Enums.DistanceTypes.Feet
         Friend LumWidth, LumLength, LumHeight As Double
 
         Friend Const R As Double = Math.PI / 180

@@ -1,6 +1,7 @@
 ' Stand-in for the plotting part of PhotomControl1.PhotomCtl, the photometric engine of another
 ' product: the plot images that reports and the iso-illuminance viewer show, drawn with
-' System.Drawing from the parsed file (Part A's candela and units, Part C's CU, spreads and LCS).
+' System.Drawing from the parsed file (the candela and units of PhotomCtl.vb, the CU, spreads and LCS
+' zones of Tables.vb).
 Namespace PhotomControl1
 
     Partial Public Class PhotomCtl
@@ -253,7 +254,7 @@ Namespace PhotomControl1
             Cd = CandelaAt(cc, g)
             Dim d = Math.Sqrt(x * x + y * y + h * h) / DistanceFactor
             Dim e = Cd * (h / DistanceFactor) / (d * d * d)
-            If LCase(IllumTag) = "fc" Then e /= 10.7639
+            If IllumTag = "fc" Then e /= 10.7639
             Return e
         End Function
 
@@ -346,7 +347,7 @@ Namespace PhotomControl1
                         Dim d = MountingHeight * k / 5, y = CSng(top + d * sc)
                         Dim d1 = 2 * d * Math.Tan(Math.Min(a1, 179) / 2 * Math.PI / 180), d2 = 2 * d * Math.Tan(Math.Min(a2, 179) / 2 * Math.PI / 180)
                         Dim e = i0 / (d / DistanceFactor) ^ 2
-                        If LCase(IllumTag) = "fc" Then e /= 10.7639
+                        If IllumTag = "fc" Then e /= 10.7639
                         c.G.DrawLine(gp, c.R.Left + 2, y, c.R.Right - 2, y)
                         Txt(c, Fmt(d), tx, y - c.F.Height / 2.0F, c.DataC)
                         Txt(c, Fmt(d1) & If(Math.Abs(d1 - d2) > 0.01 * d1, " x " & Fmt(d2), ""), tx + cw * 0.75F, y - c.F.Height / 2.0F, c.DataC)

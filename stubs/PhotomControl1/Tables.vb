@@ -1,6 +1,6 @@
 ' Stand-in for the HTML tables of the PhotomControl1 photometric engine (another product's
 ' control, not served by any registry): candela, lumen, utilisation, flood, roadway and LCS
-' tables, written from the parsed file by the calculations of Part A (PhotomCtl.vb etc.).
+' tables, written from the parsed file by the shared calculations (PhotomCtl.vb, Calculations.vb).
 Namespace PhotomControl1
     Partial Public Class PhotomCtl
 
