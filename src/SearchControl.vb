@@ -109,9 +109,7 @@ Public Class jSearchControl
     Private Sub AddFiles(ByVal files As String(), ByVal startIndex As Integer, ByVal count As Integer)
         Dim fName As String
         Dim ucnt As Integer
-        Dim item As ListViewItem
         Dim ss As String
-        Dim sSub(3) As ListViewItem
         ' Files are taken from the end of the array toward startIndex, so each folder's files are
         ' checked in reverse order. The progress step runs for every file, including ones whose
         ' extension is skipped.
@@ -341,7 +339,7 @@ Public Class jSearchControl
         If (SearchSubs = True) Then
             ' Depth-first: each subfolder is finished before the next sibling starts.
             For Each sname In SearchArray
-                RecurseDirectory(sname.ToString)
+                RecurseDirectory(sname)
             Next
         End If
 
@@ -386,7 +384,6 @@ Public Class jSearchControl
         End If
     End Sub
     Public Sub InitProgress(ByVal ctl As PictureBox, ByVal MyText As String, ByVal cnt As Long)
-        Dim tr As RectangleF = New RectangleF()
         ProgressTotal = cnt
         ProgressLast = 0
         ProgValue = 0
@@ -402,7 +399,7 @@ Public Class jSearchControl
         ' appended to the text above 50. ProgressChange2 does nothing while IsProgUsed is False.
         IsProgUsed = cnt > 30
         If IsProgUsed Then
-            Dim sLen As SizeF = New SizeF(g.MeasureString(MyText, lFont))
+            Dim sLen As SizeF = g.MeasureString(MyText, lFont)
             Dim iStartOffset As Single = sLen.Width + 2
             ' The 70 px bar box starts 2 px after the measured text width, so long paths push it
             ' to the right.

@@ -54,7 +54,7 @@ Class clsCommonDialog
     Public Function FullPath(ByVal cFileName As String) As String
         Dim PInfo As System.IO.FileInfo
         PInfo = New System.IO.FileInfo(cFileName)
-        Return CStr(PInfo.FullName)
+        Return PInfo.FullName
     End Function
 
     Private Function __GetFile(ByVal tcFilter As String, _
@@ -95,15 +95,15 @@ Class clsCommonDialog
             lnFilterIndex = tnFilterIndex
         End If
 
-        Dim oOpen As New SaveFileDialog
-        oOpen.Filter = jFilter
-        oOpen.FilterIndex = lnFilterIndex
-        oOpen.Title = jTitle
-        oOpen.FileName = jFileName
-        oOpen.RestoreDirectory = True
-        oOpen.InitialDirectory = jInitDir
-        If oOpen.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
-            fReturn = oOpen.FileName
+        Dim oSave As New SaveFileDialog
+        oSave.Filter = jFilter
+        oSave.FilterIndex = lnFilterIndex
+        oSave.Title = jTitle
+        oSave.FileName = jFileName
+        oSave.RestoreDirectory = True
+        oSave.InitialDirectory = jInitDir
+        If oSave.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
+            fReturn = oSave.FileName
         End If
 
         Return fReturn

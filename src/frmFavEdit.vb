@@ -3,7 +3,7 @@ Option Compare Text
 Public Class frmFavEdit
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFavEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         With ListView1
             .SmallImageList = fMain.ImageList1
@@ -139,16 +139,16 @@ Public Class frmFavEdit
         Try
 
             Dim tLI As ListViewItem
-            Dim tLong As Long
+            Dim tImageIndex As Long
             Dim tName As String
 
             tLI = Me.ListView1.FocusedItem
-            tLong = tLI.ImageIndex
+            tImageIndex = tLI.ImageIndex
             tName = tLI.Tag
 
             ' Image index 0 opens the Tag name as a report and adds it to the file list; any other
             ' index passes it to jAddDirectoryList.
-            If tLong = 0 Then
+            If tImageIndex = 0 Then
                 fMain.jWindow_Open(tName, frmMain.jRepTypes.jReport, False, "", "")
                 fMain.jFileList_AddTo(tName)
             Else
@@ -174,7 +174,7 @@ Public Class frmFavEdit
             ' Setting these boxes raises their TextChanged handlers, which write the same values
             ' back to the focused item; only a changed value marks the list edited.
             Me.Text1.Text = tLI.Text
-            ' Subitems 6 and 7 are the Description and Cost/Other columns added in Form1_Load.
+            ' Subitems 6 and 7 are the Description and Cost/Other columns added in frmFavEdit_Load.
             Me.TextBox1.Text = tLI.SubItems(6).Text
             Me.TextBox2.Text = tLI.SubItems(7).Text
 
@@ -217,7 +217,6 @@ Public Class frmFavEdit
         tPoint = ListView1.PointToClient(MousePosition)
         ' A press on blank space starts no drag.
         If ListView1.GetItemAt(tPoint.X, tPoint.Y) Is Nothing Then Exit Sub
-        tIndex = ListView1.GetItemAt(tPoint.X, tPoint.Y).Index
         tIndex = ListView1.GetItemAt(tPoint.X, tPoint.Y).Index
         ListView1.DoDragDrop(tIndex.ToString, DragDropEffects.Copy Or DragDropEffects.Move)
 

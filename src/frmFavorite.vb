@@ -6,7 +6,6 @@ Imports System.ComponentModel
 Friend Class frmFavorite
 	Inherits System.Windows.Forms.Form
 
-    Private fav As String
     Private MyIESFile As String
 
 
@@ -67,7 +66,6 @@ Friend Class frmFavorite
         ' Enter in any text box also lands here, so this guard keeps a dialog with nothing
         ' selected from adding an entry.
         If Not _CMD1.Enabled Then Exit Sub
-        Dim xx As Long
         Dim f As String
 		Dim li As ListViewItem
         li = New ListViewItem
@@ -85,13 +83,13 @@ Friend Class frmFavorite
 			li.Tag = f
             ' Prefer the lamp catalogue keyword and fall back to the lamp keyword when it is
             ' empty.
-            Dim mywat As String = PA.DataClass.KeyWords.LAMPCAT
-            If mywat = "" Then mywat = PA.DataClass.KeyWords.LAMP
+            Dim LampInfo As String = PA.DataClass.KeyWords.LAMPCAT
+            If LampInfo = "" Then LampInfo = PA.DataClass.KeyWords.LAMP
             li.Text = Text1.Text
             ' The order of these subitems must match the columns of ListView2: luminaire, lamp,
             ' CIE class, cutoff, NEMA type, description, cost.
             li.SubItems.Add(PA.DataClass.KeyWords.LUMINAIRE)
-            li.SubItems.Add(mywat)
+            li.SubItems.Add(LampInfo)
             li.SubItems.Add(PA.DataClass.Indoor.CIEClass)
             li.SubItems.Add(PA.DataClass.OutDoor.CutoffClassification)
             li.SubItems.Add(PA.DataClass.B.NemaTypeString)
@@ -127,9 +125,7 @@ Friend Class frmFavorite
 	End Sub
 	
 	Private Sub Text1_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Text1.KeyUp
-		Dim KeyCode As Short = eventArgs.KeyCode
-		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		If KeyCode = System.Windows.Forms.Keys.Return Then SaveFavorite()
+		If eventArgs.KeyCode = System.Windows.Forms.Keys.Return Then SaveFavorite()
 	End Sub
 	
 	Private Sub _CMD2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _CMD2.Click

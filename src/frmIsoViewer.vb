@@ -26,9 +26,6 @@ Partial Public Class frmIsoViewer
         ' NumericUpDown4's maximum becomes twice the grid width, so a saved Y position above that
         ' would throw when assigned. For example, width 6 allows 0 to 12.
         If MySetting.FCGridLoc2 > (MySetting.FCGridWidthINT2 * 2) Then MySetting.FCGridLoc2 = MySetting.FCGridWidthINT2
-        Try
-        Catch ex As Exception
-        End Try
         ' Setting the grid width fires its ValueChanged handler, which resets the Y position to
         ' the width. The saved Y position must therefore be assigned after this line.
         NumericUpDown2.Value = MySetting.FCGridWidthINT2
@@ -42,7 +39,6 @@ Partial Public Class frmIsoViewer
         ' Load draw nothing.
         If Not _Ready Then Return
         Cursor.Current = Cursors.AppStarting
-        Dim MyMsg As String
         Dim myPic As Image
 
         ' Only a tilt change, replot or options change re-parses and recalculates the file.
@@ -117,8 +113,6 @@ Partial Public Class frmIsoViewer
 
     Public Sub ChangeFile(ByVal FileName As String)
         Dim IsEnabled As Boolean
-        Dim MyMsg As String
-        Dim myPic As Image
         If IO.File.Exists(FileName) Then
             MyFile = FileName
             Me.Text = MyCaption & " (" & IO.Path.GetFileName(FileName) & ")"

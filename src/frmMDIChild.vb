@@ -85,13 +85,12 @@ Public Class frmMDIChild
         jMyTemplate = MyTemplate
         jMyPicture = MyPicture
 
-        ' From here on, a failing line is skipped. If MyReportType matches no case, Temp1 and
-        ' Temp2 stay Nothing and are still sent to the panels.
+        ' From here on, a failing line is skipped. If MyReportType matches no case, TemplateText and
+        ' WindowText stay Nothing and are still sent to the panels.
         On Error Resume Next
 
-        Dim Temp1 As String
-        Dim VB6 As Boolean = True 'v1.1.4
-        Dim Temp2 As String
+        Dim TemplateText As String
+        Dim WindowText As String
 
         'Enable buttons on starting
         fMain.bISO.Enabled = True
@@ -134,33 +133,33 @@ Public Class frmMDIChild
                     fMain.bImage2.Enabled = False
                 End If
                 fMain.bCombo.Enabled = True
-                Temp2 = "Window: " & MyIESFile
-                Temp1 = MyTemplate
+                WindowText = "Window: " & MyIESFile
+                TemplateText = MyTemplate
             Case frmMDIChild.ReportType.jFileSrc
 
-                Temp2 = "Window: " & MyIESFile
-                Temp1 = MyTemplate
+                WindowText = "Window: " & MyIESFile
+                TemplateText = MyTemplate
                 fMain.bRefresh.Enabled = True
                 fMain.bSource.Enabled = False
 
             Case frmMDIChild.ReportType.jCustomText_ISO
-                Temp1 = "Iso Report"
-                Temp2 = "Window: " & MyIESFile
+                TemplateText = "Iso Report"
+                WindowText = "Window: " & MyIESFile
                 fMain.bSource.Enabled = True
 
             Case frmMDIChild.ReportType.jCustomText_PI
-                Temp1 = "Plugin Report"
-                Temp2 = "Window: " & MyIESFile
+                TemplateText = "Plugin Report"
+                WindowText = "Window: " & MyIESFile
                 fMain.bSource.Enabled = True
 
 
             Case frmMDIChild.ReportType.jRoomEstimate
-                Temp1 = "Room Estimator" 'v1.1.4
-                Temp2 = "Window: " & MyIESFile
+                TemplateText = "Room Estimator" 'v1.1.4
+                WindowText = "Window: " & MyIESFile
         End Select
 
-        fMain.Panel1(Temp2)
-        fMain.Panel2(Temp1)
+        fMain.Panel1(WindowText)
+        fMain.Panel2(TemplateText)
         jSelectedIESFile = MyIESFile 'v1.1.4
 
         'Plugin

@@ -445,8 +445,8 @@ Public Class frmMain
         If Not File.Exists(FavoriteFile) Then Exit Sub
         Try
             For Each x As XElement In XElement.Load(FavoriteFile).Elements("Item")
-                Dim li As New ListViewItem(CStr(x.@Text))
-                li.Tag = CStr(x.@Path)
+                Dim li As New ListViewItem(x.@Text)
+                li.Tag = x.@Path
                 li.ImageIndex = CInt(x.@Image)
                 For Each s As XElement In x.Elements("Sub")
                     li.SubItems.Add(s.Value)

@@ -34,8 +34,8 @@ Public Class frmSearch
         MySetting.MainSearchChk3 = chkSubfolders.Checked
 
         If fMain.IsSearching = True Then
-            Dim MsgAns As MsgBoxResult = MessageBox.Show("Closing this window will cancel this search operation. Would you like to continue?", "File Search", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-            If MsgAns = MsgBoxResult.No Then
+            Dim MsgAns As DialogResult = MessageBox.Show("Closing this window will cancel this search operation. Would you like to continue?", "File Search", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            If MsgAns = Windows.Forms.DialogResult.No Then
                 e.Cancel = True
             Else
                 Try
