@@ -1,7 +1,4 @@
 Imports Plugin.Interfaces
-Imports sc = System.Collections.Specialized
-Imports System.IO
-Imports System.Security.AccessControl
 
 Module Module1
 
@@ -84,7 +81,7 @@ Module Module1
     Public jMyTemplate As String
     Public jMyPicture As String
     Public CurrentReport As String
-    Public TempBool As Boolean '--glb temporary boolean
+    Public WantLargeIsoChart As Boolean '--the iso viewer asks for the large iso chart in the next report
     Public IsHelpCenter As Boolean
     Public IsReportOpen As Boolean
     Public IsOptionsOpen As Boolean

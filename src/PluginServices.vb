@@ -35,7 +35,7 @@ Friend Class PluginServices
             For i = 0 To strFiles.Length - 1
                 Try
                     objDLL = [Assembly].LoadFrom(strFiles(i))
-                    addInReport.AppendLine(objDLL.Location.ToString)
+                    addInReport.AppendLine(objDLL.Location)
                     If ExamineAssembly(objDLL, strInterface, plugins) Then
                         bFound = True
                     End If
@@ -45,11 +45,11 @@ Friend Class PluginServices
             Next
         Next
         addInReport = Nothing
-        Dim intFiles As AvailablePlugin()
-        ReDim intFiles(plugins.Count - 1)
+        Dim found As AvailablePlugin()
+        ReDim found(plugins.Count - 1)
         If plugins.Count Then
-            plugins.CopyTo(intFiles)
-            Return intFiles
+            plugins.CopyTo(found)
+            Return found
         Else
             Return Nothing
         End If
@@ -58,14 +58,14 @@ Friend Class PluginServices
     Private Shared Function ExamineAssembly(ByVal objDLL As [Assembly], ByVal strInterface As String, _
              ByVal Plugins As ArrayList) As Boolean
 
-        Dim args() As System.Type, casString As String
+        Dim types() As System.Type, casString As String
         Dim objInterface As System.Type
         Dim objClass As System.Type, objTest As System.Type
         Dim blnFound As Boolean = False
 
-        args = objDLL.GetTypes()
+        types = objDLL.GetTypes()
 
-        For Each objClass In args
+        For Each objClass In types
             If objClass.IsPublic Then
                 If Not ((objClass.Attributes And _
                                   TypeAttributes.Abstract) _

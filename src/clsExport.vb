@@ -25,43 +25,43 @@ Public Class clsExport
             Exit Sub
         End If
 
-        Dim isHtml As String
+        Dim htmFile As String
         If nHTMLOutPut = "" Then
             Dim jChoice As New clsCommonDialog
             Dim NoExt As String = Path.GetFileNameWithoutExtension(nFileOutPut)
-            isHtml = jChoice.SaveFilePicker(NoExt, "Select or Type a Report Name...", "Web files (*.htm)|*.htm", MySetting.LastExportPath)
+            htmFile = jChoice.SaveFilePicker(NoExt, "Select or Type a Report Name...", "Web files (*.htm)|*.htm", MySetting.LastExportPath)
             jChoice = Nothing
         Else 'output html is specified
-            isHtml = nHTMLOutPut
+            htmFile = nHTMLOutPut
         End If
 
         Cursor.Current = Cursors.WaitCursor
 
-        If isHtml = "" Then
+        If htmFile = "" Then
             Exit Sub
         End If
 
         ' Case-insensitive, as Windows paths are. If source and target were the same file, the
         ' delete below would remove the report before copying it. Raising error 810 sends control
         ' to L0.
-        If nFileOutPut.ToUpper() = isHtml.ToUpper() Then
+        If nFileOutPut.ToUpper() = htmFile.ToUpper() Then
             Err.Raise(810, "ExportAsHTML", "Report source and destination cannot be the same.")
         End If
 
-        MySetting.LastExportPath = System.IO.Path.GetDirectoryName(isHtml)
+        MySetting.LastExportPath = System.IO.Path.GetDirectoryName(htmFile)
 
         ' File.Copy without overwrite throws on an existing target, so any existing page is
         ' deleted first.
-        If File.Exists(isHtml) = True Then File.Delete(isHtml)
-        File.Copy(nFileOutPut, isHtml)
+        If File.Exists(htmFile) = True Then File.Delete(htmFile)
+        File.Copy(nFileOutPut, htmFile)
 
         'Copy css style file if not already there
-        Directory.CreateDirectory(Path.GetDirectoryName(isHtml) & "\images\")
-        Dim g As String = Path.GetDirectoryName(isHtml) & "\images\ReportStyle.css"
+        Directory.CreateDirectory(Path.GetDirectoryName(htmFile) & "\images\")
+        Dim cssFile As String = Path.GetDirectoryName(htmFile) & "\images\ReportStyle.css"
         ' The stylesheet is only copied when missing, so an edited ReportStyle.css already in the
         ' export folder is kept.
-        If File.Exists(g) = False Then
-            File.Copy(jConfigPath & MySetting.ReportStyleFile, g, True)
+        If File.Exists(cssFile) = False Then
+            File.Copy(jConfigPath & MySetting.ReportStyleFile, cssFile, True)
         End If
 
         'Copy supporting files over
@@ -81,8 +81,8 @@ Public Class clsExport
 
         ' Images for this report start with its base name minus "_rep". For example, report
         ' "Lamp1_rep" takes "Lamp1_0.png".
-        Dim f As String = Path.GetFileNameWithoutExtension(nFileOutPut)
-        f = f.Replace("_rep", "")
+        Dim prefix As String = Path.GetFileNameWithoutExtension(nFileOutPut)
+        prefix = prefix.Replace("_rep", "")
 
         For Each source In System.IO.Directory.GetFiles(jTempPathImg)
             Application.DoEvents()
@@ -91,9 +91,9 @@ Public Class clsExport
             AppBar.Text = AppBar.Value
             AppBar.PerformStep()
 
-            If Path.GetFileNameWithoutExtension(source).StartsWith(f) Then
+            If Path.GetFileNameWithoutExtension(source).StartsWith(prefix) Then
 
-                target = AddBackSlash(System.IO.Path.GetDirectoryName(isHtml)) & "images\" & System.IO.Path.GetFileName(source)
+                target = AddBackSlash(System.IO.Path.GetDirectoryName(htmFile)) & "images\" & System.IO.Path.GetFileName(source)
                 If File.Exists(target) = True Then File.Delete(target)
                 FileCopy(source, target)
             End If
@@ -104,7 +104,7 @@ Public Class clsExport
         'Copy imported image over
         If IsNothing(MySetting.ReportImage) = False Then
             Dim ImgOrg As String = jTempPathImg & "Header.png"
-            FileCopy(ImgOrg, Path.GetDirectoryName(isHtml) & "\images\Header.png")
+            FileCopy(ImgOrg, Path.GetDirectoryName(htmFile) & "\images\Header.png")
         End If
 
 L0:
@@ -373,7 +373,6 @@ L0:
         Cursor.Current = Cursors.WaitCursor
 
         Dim f As frmMDIChild = fMain.ActiveMdiChild
-        Dim AxWebBrowser1 As AxHost = f.AxWebBrowser1
 
         'Select All text window.
         f.AxWebBrowser1.ExecWB(OLECMDID.OLECMDID_SELECTALL, OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)

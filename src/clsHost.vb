@@ -228,9 +228,7 @@ Friend Class clsHost
     ''' Returns whatever jSearchContent_Add reports for this file.
     ''' </summary>
     Function SearchContent_Add(ByVal FileName As String) As Boolean Implements IHost.SearchContent_Add
-        Dim bAddItems As Boolean
-        bAddItems = fMain.jSearchContent_Add(FileName)
-        Return bAddItems
+        Return fMain.jSearchContent_Add(FileName)
     End Function
 #End Region
 

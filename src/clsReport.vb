@@ -76,8 +76,6 @@ Friend Class clsReport
             ' image suffix must be added to both for the src to find the file. The page must
             ' therefore sit beside its images folder.
             RelPath = "images\" & fName
-            FilePathTotal = FilePathTotal
-            fName = fName
             RepTitle = Module1.MainCaption
             ' Always True in this method, so every MasterFile test below passes.
             MasterFile = True
@@ -147,28 +145,28 @@ Friend Class clsReport
             End If
             st = con.DataClass.KeyWords.WEBLINK1
             If st <> "" Then
-                Dim sTooFar As String
+                Dim sHref As String
                 If Not st.ToLower.StartsWith("http") Then
-                    sTooFar = "http://" & st
+                    sHref = "http://" & st
                 Else
-                    sTooFar = st
+                    sHref = st
                 End If
                 ' Only the shown text is shortened, the href keeps the full address: a
                 ' 30-character address shows its first 23 characters followed by "...".
                 If st.Length > 23 Then st = Mid(st, 1, 23) & "..."
-                page.AppendLine("<TR><TD class=bName>Web Link:</TD><TD class=bValue COLSPAN=3><a target=""_blank"" href=""" & System.Net.WebUtility.HtmlEncode(sTooFar) & """>" & System.Net.WebUtility.HtmlEncode(st) & "</TD></TR>")
+                page.AppendLine("<TR><TD class=bName>Web Link:</TD><TD class=bValue COLSPAN=3><a target=""_blank"" href=""" & System.Net.WebUtility.HtmlEncode(sHref) & """>" & System.Net.WebUtility.HtmlEncode(st) & "</TD></TR>")
             End If
             frmP.ProgressChange(ProgressStu)
             st = con.DataClass.KeyWords.WEBLINK2
             If st <> "" Then
-                Dim sTooFar As String
+                Dim sHref As String
                 If Not st.ToLower.StartsWith("http") Then
-                    sTooFar = "http://" & st
+                    sHref = "http://" & st
                 Else
-                    sTooFar = st
+                    sHref = st
                 End If
                 If st.Length > 23 Then st = Mid(st, 1, 23) & "..."
-                page.AppendLine("<TR><TD class=bName>Web Link:</TD><TD class=bValue COLSPAN=3><a target=""_blank"" href=""" & System.Net.WebUtility.HtmlEncode(sTooFar) & """>" & System.Net.WebUtility.HtmlEncode(st) & "</TD></TR>")
+                page.AppendLine("<TR><TD class=bName>Web Link:</TD><TD class=bValue COLSPAN=3><a target=""_blank"" href=""" & System.Net.WebUtility.HtmlEncode(sHref) & """>" & System.Net.WebUtility.HtmlEncode(st) & "</TD></TR>")
             End If
 
             st = System.Net.WebUtility.HtmlEncode(con.DataClass.KeyWords.LUMINAIRE)
@@ -421,9 +419,9 @@ Friend Class clsReport
 
             Dim sTd As String = ""
 
-            ' TempBool requests the large chart for one report; it is cleared once used so later
-            ' reports follow the setting again.
-            If RepSetting.IsoFCPlotLRG = True Or TempBool = True Then
+            ' WantLargeIsoChart requests the large chart for one report; it is cleared once used so
+            ' later reports follow the setting again.
+            If RepSetting.IsoFCPlotLRG = True Or WantLargeIsoChart = True Then
                 ProgressStu = "Make Large ISOFC Chart"
                 frmP.ProgressChange(ProgressStu)
                 ' Grid geometry for the large chart comes from MySetting, line values and display
@@ -433,7 +431,7 @@ Friend Class clsReport
                     sTd = sTd & "<tr><td><CENTER><BR>" & "<IMG border=0 alt="""" src=""" & RelPath & "_6" & Module1.PicEXT & """></CENTER><BR></td></tr>"
                 End If
                 PicCount = PicCount + 1
-                TempBool = False
+                WantLargeIsoChart = False
             End If
 
             If RepSetting.LCSGraph And IsAcuityVersion Then
@@ -445,7 +443,7 @@ Friend Class clsReport
                     sTd = sTd & "<tr><td><CENTER><BR>" & "<IMG border=0 alt="""" src=""" & RelPath & "_8" & Module1.PicEXT & """></CENTER></td></tr>"
                 End If
                 PicCount = PicCount + 1
-                TempBool = False
+                WantLargeIsoChart = False
             End If
 
             If sTd <> "" Then
@@ -667,10 +665,10 @@ Friend Class clsReport
     ''' it.
     ''' </summary>
     Public Sub PrintCustomreport(ByVal FileName As String, ByVal PageSource As String, ByVal PageTitle As String, Optional ByVal ProgInd As ctlProgress = Nothing)
-        Dim cssText As String = IO.Path.GetDirectoryName(FileName) & "\images\ReportStyle.css"
+        Dim cssPath As String = IO.Path.GetDirectoryName(FileName) & "\images\ReportStyle.css"
 
         Dim page As New IO.StreamWriter(FileName)
-        page.WriteLine(Me.MakeHeader(cssText, PageTitle))
+        page.WriteLine(Me.MakeHeader(cssPath, PageTitle))
         page.WriteLine(PageSource)
 
         page.WriteLine("</BODY></HTML>")
@@ -680,7 +678,7 @@ Friend Class clsReport
     ''' <summary>
     ''' The name is written unquoted, so it must be a single word without spaces.
     ''' </summary>
-    Public Function AddLink(ByVal MyName As String) As Object
+    Public Function AddLink(ByVal MyName As String) As String
         Return "<A NAME=" & MyName & ">"
     End Function
     Private Function MakeHeaderImage(ByVal cssPath As String, ByVal RelPath As String, ByVal HeaderText As String) As String
@@ -719,16 +717,16 @@ Friend Class clsReport
             If IO.File.Exists(cssPath) Then IO.File.Delete(cssPath)
             IO.File.Copy(CssFile, cssPath, True)
         End If
-        Dim st2 As String
-        Dim lrgTable As String
+        Dim head As String
+        Dim containerStyle As String
         ' The container centres a 650-pixel column; PrintDoc closes it around the candela table so
         ' that table is not held to this width.
-        lrgTable = "<style>#container{margin: 0px auto; width: 650px;" & vbTab & "position: relative;" & vbTab & "text-align: left; padding: 0px;}</style>"
-        st2 = "<!DOCTYPE HTML PUBLIC ""-//W3C//DTD HTML 4.0 Transitional//EN"">" + vbNewLine + _
+        containerStyle = "<style>#container{margin: 0px auto; width: 650px;" & vbTab & "position: relative;" & vbTab & "text-align: left; padding: 0px;}</style>"
+        head = "<!DOCTYPE HTML PUBLIC ""-//W3C//DTD HTML 4.0 Transitional//EN"">" + vbNewLine + _
         "<!-- Generated By: " & Module1.MainCaption & " -->" & vbNewLine & "<HTML><HEAD><TITLE>" & DocTitle & _
-        "</TITLE>" + vbNewLine + "<meta http-equiv=""Content-Type"" content=""text/html""; charset=""utf-8""  />" + vbNewLine + "<LINK href=""images\ReportStyle.css"" type=text/css rel=stylesheet>" + vbNewLine + "</HEAD><BODY> " + vbNewLine + lrgTable
+        "</TITLE>" + vbNewLine + "<meta http-equiv=""Content-Type"" content=""text/html""; charset=""utf-8""  />" + vbNewLine + "<LINK href=""images\ReportStyle.css"" type=text/css rel=stylesheet>" + vbNewLine + "</HEAD><BODY> " + vbNewLine + containerStyle
         NewReportStyle = False
-        Return st2
+        Return head
 L0:
         System.Windows.Forms.Application.DoEvents()
         ErrorHandle("Error loading report styles schema from file: '" & CssFile & "'. The file cannot be written.", Err.Description, "")
@@ -759,7 +757,7 @@ L0:
     ''' Reads the stylesheet whole with the legacy file functions. On error it reports and returns
     ''' the title head without the stylesheet.
     ''' </summary>
-    Public Function MakeHeader8883(ByVal cssPath As String) As String
+    Public Function MakeInlineHeader(ByVal cssPath As String) As String
         Dim ssText As String
         Dim cssText As String
         ssText = "<!DOCTYPE HTML PUBLIC ""-//W3C//DTD HTML 4.0 Transitional//EN""><html><head><title>" & RepTitle & "</title></head>"
@@ -777,7 +775,7 @@ L0:
         Finally
         End Try
 
-        MakeHeader8883 = ssText
+        MakeInlineHeader = ssText
 
     End Function
     ''' <summary>
@@ -813,9 +811,8 @@ L0:
         newText = newText.Replace(" ™", "")
         newText = newText.Replace("™", "")
         newText = newText.Replace("ō", "o")
-        Dim myc As Char = Char.ConvertFromUtf32(34)
-        newText = newText.Replace(Convert.ToString(myc), "''")
-        newText = newText.Replace(Convert.ToString(myc), "in")
+        newText = newText.Replace("""", "''")
+        newText = newText.Replace("""", "in")
 
         Return newText
     End Function

@@ -189,7 +189,7 @@ Partial Public Class frmIsoViewer
         MySetting.FCGridTilt2 = NumericUpDown3.Value
         MySetting.FCGridLoc2 = NumericUpDown4.Value
 
-        TempBool = True
+        WantLargeIsoChart = True
         Dim Found As Boolean
         Dim F As frmMDIChild
         ' An open window for the same file is refreshed; otherwise a new report window is opened.

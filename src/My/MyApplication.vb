@@ -11,7 +11,7 @@ Namespace My
             Dim i As Integer
             Dim lHasFile As Boolean = False
             For i = 0 To e.CommandLine.Count - 1
-                lcFile = e.CommandLine(i).ToString()
+                lcFile = e.CommandLine(i)
                 If File.Exists(lcFile) Then
                     fMain.jFileList_AddTo(lcFile)
                     fMain.jWindow_Open(lcFile, frmMain.jRepTypes.jReport, False, "", "")
@@ -23,7 +23,7 @@ Namespace My
                     ' Restores to the saved state rather than Normal, so a maximized window comes
                     ' back maximized.
                     If fMain.WindowState = FormWindowState.Minimized Then _
-                     fMain.WindowState = CType(MySetting.MainWinStat, FormWindowState)
+                     fMain.WindowState = MySetting.MainWinStat
                     ' Lets the state change be processed before the window is activated.
                     My.Application.DoEvents()
                     fMain.Activate()
