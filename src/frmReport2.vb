@@ -18,7 +18,7 @@ Public Class frmReport2
     dType = DataType
   End Sub
 
-  Public Sub jReOrder888()
+  Public Sub jReOrder()
     Dim MyChangeStr As String
     Dim I As Integer
   End Sub
